@@ -1,0 +1,52 @@
+using System;
+using System.IO;
+using System.Net;
+using System.Text.RegularExpressions;
+using System.Windows;
+using System.Windows.Controls;
+
+namespace QUASAREN.Dialogs
+{
+    /// <summary>
+    /// Interaction logic for DownloadFileWindow.xaml
+    /// </summary>
+    public partial class DownloadFileWindow : Window
+    {
+        private readonly WebClient client;
+
+        public DownloadFileWindow(Uri uri)
+        {
+            InitializeComponent();
+            Status.Text = uri.ToString();
+            client = new WebClient();
+            client.DownloadProgressChanged += DownloadProgressChanged;
+            client.DownloadFileCompleted += DownloadFileCompleted;
+            // The download goes to a fixed temporary name in the working directory; it is renamed
+            // only once the server's Content-Disposition header is known.
+            client.DownloadFileAsync(uri, "tmp.zip");
+        }
+
+        private void DownloadProgressChanged(object sender, DownloadProgressChangedEventArgs e)
+        {
+            Progress.Value = e.ProgressPercentage;
+        }
+
+        private void DownloadFileCompleted(object sender, System.ComponentModel.AsyncCompletedEventArgs e)
+        {
+            var p = client.ResponseHeaders != null ? client.ResponseHeaders.GetValues("Content-Disposition") : null;
+            if (p != null && !string.IsNullOrEmpty(p[0]))
+            {
+                var regex = new Regex("LPOS.*zip",RegexOptions.IgnoreCase);
+                // Match takes the span from the first "LPOS" to the last "zip",
+                // case-insensitively; with no match the name is empty.
+                var fileName = regex.Match(p[0]).Value;
+                if (fileName.IndexOfAny(Path.GetInvalidFileNameChars()) < 0)
+                {
+                    // File.Move throws if a file with that name already exists.
+                    File.Move("tmp.zip", fileName);
+                }
+            }
+            Close();
+        }
+    }
+}

@@ -1,0 +1,4 @@
+namespace QUASAREN
+{
+    public enum SaveLoadMode { Save, Load };
+}
