@@ -31,6 +31,10 @@ namespace QUASAREN.Snmp
 				list.Add((byte) (i & 0xFF));
 				i >>= 8;
 			}
+			// A sign octet is kept when the top octet's high bit would read as the wrong sign, e.g.
+			// 128 gives 0x00 0x80 and -129 gives 0xFF 0x7F.
+			if ((i == 0) == (((byte) list[list.Count - 1] & 0x80) != 0))
+				list.Add((byte) i);
 
 			octVal = new byte[list.Count];
 			int j=0;
@@ -56,6 +60,8 @@ namespace QUASAREN.Snmp
 				list.Add((byte) (i & 0xFF));
 				i >>= 8;
 			}
+			if ((i == 0) == (((byte) list[list.Count - 1] & 0x80) != 0))
+				list.Add((byte) i);
 
 			octVal = new byte[list.Count];
 			int j=0;
@@ -69,7 +75,8 @@ namespace QUASAREN.Snmp
 				throw new Exception("truncation error for 32-bit integer coding");
 			}
 
-			int i = 0;
+			// The first octet's high bit is the sign, so the value starts from all ones when set.
+			int i = (x.octVal.Length > 0 && x.octVal[0] > 0x7F) ? -1 : 0;
 			for (int j=0;j<x.octVal.Length;j++)
 				i = (i << 8) | x.octVal[j];
 			return i;
@@ -77,7 +84,7 @@ namespace QUASAREN.Snmp
 
 		public static implicit operator long(Integer x) 
 		{			
-			long i = 0;
+			long i = (x.octVal.Length > 0 && x.octVal[0] > 0x7F) ? -1 : 0;
 
 			if (x.octVal.Length > 8) 
 				throw new Exception("truncation error for 64-bit integer coding");

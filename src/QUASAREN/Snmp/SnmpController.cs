@@ -37,7 +37,8 @@ namespace QUASAREN.Snmp
         #endregion
 
         /// <summary>
-        /// Sends one broadcast write per local address; the value written is that local address.
+        /// Sends one write per local address to the scan address of the settings (broadcast by
+        /// default); the value written is that local address.
         /// The result of SNMPReadWrite is ignored, so a failed send is not reported.
         /// </summary>
         public static void Scanning()
@@ -46,7 +47,7 @@ namespace QUASAREN.Snmp
             foreach (IPAddress ip in hostInfo.AddressList)
             {
                 Parameter parameter = new Parameter("pScan", typeof(IPAddress), new uint[] { 1, 3, 6, 1, 4, 1, 18, 2, 1, 3, 6 }, ip);
-                SNMPReadWrite(IPAddress.Broadcast, new List<Parameter> { parameter }, Rights.Write);
+                SNMPReadWrite(IPAddress.Parse(Properties.Settings.Default.ScanAddress), new List<Parameter> { parameter }, Rights.Write);
             }
         }
 
