@@ -75,6 +75,8 @@ namespace QUASAREN
             Reset = new RoutedUICommand("Перезагрузить", "Перезагрузить", typeof(@Commands));
             DeviceImage = new RoutedUICommand("Фоновый рисунок", "Фоновый рисунок", typeof(@Commands));
             DeleteDeviceImage = new RoutedUICommand("Убрать фоновый рисунок", "Убрать фоновый рисунок", typeof(@Commands));
+            LoginDefaultCommand = new RoutedUICommand("Логин по умолчанию", "LoginDefault", typeof(@Commands));
+            PasswordDefaultCommand = new RoutedUICommand("Пароль по умолчанию", "PasswordDefault", typeof(@Commands));
             
 
             #endregion    
@@ -86,6 +88,8 @@ namespace QUASAREN
         public static RoutedUICommand Reset { get; private set; }
         public static RoutedUICommand DeviceImage { get; private set; }
         public static RoutedUICommand DeleteDeviceImage { get; private set; }
+        public static RoutedUICommand LoginDefaultCommand { get; private set; }
+        public static RoutedUICommand PasswordDefaultCommand { get; private set; }
 
         public static RoutedUICommand New { get; private set; }
         public static RoutedUICommand Open { get; private set; }

@@ -11,6 +11,7 @@ using System.Windows.Data;
 using System.Windows.Input;
 using System.Windows.Media;
 using System.Windows.Media.Imaging;
+using System.Windows.Shapes;
 using System.Runtime.Serialization;
 using System.Runtime.Serialization.Formatters.Binary;
 using Microsoft.Win32;
@@ -1007,6 +1008,12 @@ namespace QUASAREN
                 link.Visibility = Convert.ToBoolean(link.Status & Properties.Settings.Default.LinkView) ? Visibility.Visible : Visibility.Hidden;
         }
 
+        private void cbDeviceView_SelectionChanged(object sender, SelectionChangedEventArgs e)
+        {
+            // The tiles and ports follow this setting through their bindings.
+            Settings.Default.DeviceView = (DeviceView)cbDeviceView.SelectedIndex;
+        }
+
         #endregion
 
         #region Settings
@@ -1015,7 +1022,11 @@ namespace QUASAREN
         {
             SettingsDialog settingsDialog = new SettingsDialog();
             settingsDialog.Owner = this;
-            settingsDialog.ShowDialog();
+            if (settingsDialog.ShowDialog() == true)
+            {
+                cbDeviceView.SelectedIndex = (int)Settings.Default.DeviceView;
+                cbLinkView.SelectedIndex = settingsDialog.cbLinkView.SelectedIndex;
+            }
         }
 
         #endregion

@@ -105,6 +105,13 @@ namespace QUASAREN
 				portContextMenu.Visibility = Visibility.Hidden;
 		}
 
+		/// <summary>
+		/// An E1 port shown in an STM1 block: it belongs to the device tile like its other ports.
+		/// </summary>
+		public VPort(VisualDevice visualDevice, E1Port port, VPort vPort, VisualSTM1Block block) : this(visualDevice, port)
+		{
+		}
+
 		private void InitializeMenuEthernet()
 		{
 			portContextMenu.Items.Add(new MenuItem() { Command = Commands.EthernetModePowerDown, CommandTarget = this });

@@ -383,8 +383,8 @@ namespace QUASAREN {
 
             // Single-pass loop: each recognised mask lays out its Ethernet ports, sets the first
             // E1 column x and breaks out.
+            int x;
             while (true) {
-                int x;
                 VPort port;
 
                 // This literal has 36 set bits and cannot equal a 32-bit mask; if EthMask is

@@ -2,6 +2,8 @@ using System;
 
 namespace QUASAREN.Dialogs
 {
+    public delegate void IntValueEventHadler(object sender, ValueEventArgs<int> e);
+
     /// <summary>
     /// Carries the value before and after a change to event handlers.
     /// </summary>

@@ -1,4 +1,3 @@
-using QUASAREN.Classes;
 using System.Windows;
 using System.Windows.Controls;
 
