@@ -14,6 +14,9 @@ namespace QUASAREN.Dialogs.Settings {
 			// Offers periods 0 through 30 inclusive, 31 items.
 			for (int i = 0; i <= 30; i++)
 				pSynchroPeriod.Items.Add(i);		
+			// Zones -12 to +12: TimeZoneConverter shifts a zone by 12 to its position.
+			for (int i = -12; i <= 12; i++)
+				pTimeZone.Items.Add(i);
 			// Runs after InitializeComponent and after the period list is filled, so bound
 			// controls and items exist.
 			InitializeBinding();
