@@ -153,8 +153,8 @@ namespace QUASAREN
 
             PingReply reply = pingSender.Send(IP, timeout, buffer, options);
 
-            // Any reply other than Success, including a timeout, counts as Offline.
-            Status = (reply.Status == IPStatus.Success) ? DeviceStatus.Connected : DeviceStatus.Offline;
+            // Any reply other than Success, including a timeout, counts as Disconnected.
+            Status = (reply.Status == IPStatus.Success) ? DeviceStatus.Connected : DeviceStatus.Disconnected;
         }
 
 
@@ -185,6 +185,8 @@ namespace QUASAREN
         }
         /// <summary>
         /// Devices are equal when their IP addresses are equal, whatever their names or ports.
+        /// Equality and hashing use only the IP, so two devices with the same address count as one
+        /// in sets and dictionaries. Keep both methods in step.
         /// </summary>
         public override bool Equals(object obj)
         {
@@ -193,7 +195,7 @@ namespace QUASAREN
         }
         public override int GetHashCode()
         {
-            return IP.GetHashCode() * base.GetHashCode();
+            return IP.GetHashCode();
         }
 
         #region Serialization

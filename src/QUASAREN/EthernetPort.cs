@@ -1,7 +1,6 @@
 using System;
 using System.Net;
 using System.Net.NetworkInformation;
-using SnmpSharpNet;
 using QUASAREN.Snmp;
 using System.Runtime.Serialization;
 namespace QUASAREN
@@ -30,7 +29,10 @@ namespace QUASAREN
         /// <summary>
         /// A new port has no remote link yet: the address is Any and the port number is 0.
         /// </summary>
-        public EthernetPort(Device device, uint number):base(device,PortType.Ethernet,number)
+        public EthernetPort(Device device, uint number):this(device,PortType.Ethernet,number)
+        {
+        }
+        protected EthernetPort(Device device, PortType type, uint number):base(device,type,number)
         {
             destinationIP=System.Net.IPAddress.Any;
             destinationPort=0;

@@ -21,8 +21,8 @@ namespace QUASAREN
         /// <summary>
         /// Remote endpoint set by ConnectTo. It stays null and 0 until an Ethernet port is linked.
         /// </summary>
-        private IPAddress destinationIP;
-        private int destinationPort;
+        protected IPAddress destinationIp;
+        protected int destinationPort;
 
         /// <summary>
         /// Each group is built once in the constructor, and the private setters keep its membership
@@ -37,7 +37,7 @@ namespace QUASAREN
 
         public override IPAddress DestinationIP
         {
-            get { return destinationIP; }
+            get { return destinationIp; }
         }
 
         public override int DestinationPort
@@ -49,7 +49,11 @@ namespace QUASAREN
         /// Every OID ends with the table index number + 1, so port 0 reads index 1 and port 3 reads
         /// index 4.
         /// </summary>
-        public MuxEthernetPort(Mux mux, uint number) : base(mux, number)
+        public MuxEthernetPort(Mux mux, uint number) : this(mux, PortType.Ethernet, number)
+        {
+        }
+
+        public MuxEthernetPort(Mux mux, PortType type, uint number) : base(mux, type, number)
         {
             // Статус
             pTextStatus = new Parameter(string.Format("pTextStatus{0}", number), typeof(string),
@@ -304,7 +308,7 @@ namespace QUASAREN
         {
             if (port.Type == PortType.Ethernet)
             {
-                destinationIP = port.IP;
+                destinationIp = port.IP;
                 // The uint port number is stored as int.
                 destinationPort = (int) port.Number;
                 // Raised only after both fields are set, so listeners never see a half-updated
@@ -332,7 +336,7 @@ namespace QUASAREN
             CountersParameters =
                 (List<Parameter>)info.GetValue("CountersParameters", typeof(List<Parameter>));
             // c IP и портом назначения
-            destinationIP = (IPAddress) info.GetValue("ethDestinationIP", typeof (IPAddress));
+            destinationIp = (IPAddress) info.GetValue("ethDestinationIP", typeof (IPAddress));
             // destinationIP can come back null for a port that was never linked.
             destinationPort = info.GetInt32("ethDestinationPort");
         }
@@ -347,7 +351,7 @@ namespace QUASAREN
             info.AddValue("RstpParameters", RstpParameters);
             info.AddValue("CountersParameters", CountersParameters);
             // c IP и портом назначения
-            info.AddValue("ethDestinationIP", destinationIP);
+            info.AddValue("ethDestinationIP", destinationIp);
             info.AddValue("ethDestinationPort", destinationPort);
         }
 

@@ -3,7 +3,6 @@ using System.Collections.Generic;
 using System.Net;
 using System.Net.NetworkInformation;
 using QUASAREN.Snmp;
-using SnmpSharpNet;
 
 using System.Runtime.Serialization;
 namespace QUASAREN

@@ -2,7 +2,7 @@ using System;
 using System.Runtime.Serialization;
 using System.Net;
 using System.Collections.Generic;
-using QUASAREN.Convertors;
+using QUASAREN.ValueConvertors;
 using System.Security.Permissions;
 
 namespace QUASAREN

@@ -51,6 +51,9 @@ namespace QUASAREN
         /// </summary>
         public DateTime SoftwareDate { get; private set; }
 
+        public readonly Parameter pSystemID = new Parameter("pSystemID",
+            typeof(string), new uint[]{1, 3, 6, 1, 4, 1, 18, 2, 1, 1, 7});
+
         #endregion
 
         #region IP Parameters
@@ -182,7 +185,7 @@ namespace QUASAREN
                 new Parameter("pFirmwareVersion", typeof(string), new uint[]{1, 3, 6, 1, 4, 1, 18, 2, 1, 1, 2}),
                 new Parameter("pBootloaderVersion", typeof(string), new uint[]{1, 3, 6, 1, 4, 1, 18, 2, 1, 1, 4}),
                 new Parameter("pProbeVersion", typeof(string), new uint[]{1, 3, 6, 1, 4, 1, 18, 2, 1, 1, 10}),
-                new Parameter("pSystemID", typeof(string), new uint[]{1, 3, 6, 1, 4, 1, 18, 2, 1, 1, 7}),
+                pSystemID,
                 new Parameter("pDescriptor", typeof(string), new uint[]{1, 3, 6, 1, 2, 1, 1, 1}),
                 new Parameter("pContact", typeof(string), new uint[]{1, 3, 6, 1, 2, 1, 1, 4}),
                 new Parameter("pLocation", typeof(string), new uint[]{1, 3, 6, 1, 2, 1, 1, 6}),
@@ -594,8 +597,8 @@ namespace QUASAREN
         /// </summary>
         public void SetCurrentTime()
         {
-            Parameter pDate = new Parameter("pDate", typeof(string), new uint[] { 1, 3, 6, 1, 4, 1, 18, 2, 1, 2, 1 }, DateTime.Now.ToString("HH:mm:ss"));
-            Parameter pTime = new Parameter("pTime", typeof(string), new uint[] { 1, 3, 6, 1, 4, 1, 18, 2, 1, 2, 2 }, DateTime.Now.ToString("dd.MM.yy"));
+            Parameter pDate = new Parameter("pDate", typeof(string), new uint[] { 1, 3, 6, 1, 4, 1, 18, 2, 1, 2, 1 }, DateTime.Now.ToString("dd.MM.yy"));
+            Parameter pTime = new Parameter("pTime", typeof(string), new uint[] { 1, 3, 6, 1, 4, 1, 18, 2, 1, 2, 2 }, DateTime.Now.ToString("HH:mm:ss"));
             SnmpController.SNMPReadWrite(IP, new List<Parameter> { pDate, pTime }, Rights.Write);
         } 
 
