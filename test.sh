@@ -3,3 +3,5 @@
 set -euo pipefail
 cd "$(dirname "$0")"
 export MONO_IOMAP=all
+# QUASAREN: SNMP, model and converter tests on .NET (the program's non-UI files, WPF shims in tests/Quasaren.Tests/Shims)
+dotnet test tests/Quasaren.Tests
