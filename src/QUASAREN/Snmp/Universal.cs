@@ -173,10 +173,9 @@ namespace QUASAREN.Snmp
                 while (k-- > 0)
                     n = (n << 8) | ReadByte(s);
             }
-            if (n > s.Length - s.Position)
-                throw new InvalidDataException("BER element truncated");
             u.bytes = new byte[n];
-            s.Read(u.bytes, 0, n);
+            if (s.Read(u.bytes, 0, n) < n)
+                throw new InvalidDataException("BER element truncated");
             switch (u.Tag)
             {
                 case SnmpType.Integer:
