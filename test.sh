@@ -7,3 +7,9 @@ export MONO_IOMAP=all
 dotnet build src/QUASAREN/QUASAREN.csproj
 # QUASAREN: SNMP, model and converter tests on .NET (the program's non-UI files, WPF shims in tests/Quasaren.Tests/Shims)
 dotnet test tests/Quasaren.Tests
+# Fire Alarm Monitor: the program, then its tests with Mono under Xvfb (evilwm lets the window maximize);
+# the NUnit console is copied beside the tests so that Application.StartupPath is their folder
+dotnet build src/App.vbproj
+dotnet build tests/FireAlarm.Tests/FireAlarm.Tests.vbproj
+(cd tests/FireAlarm.Tests/bin/Debug/net48 && timeout 600 xvfb-run -a -s "-screen 0 1280x1024x24" \
+  sh -c 'evilwm 2>/dev/null & mono nunit3-console.exe FireAlarm.Tests.dll --inprocess --noresult')
