@@ -11,5 +11,8 @@ dotnet test tests/Quasaren.Tests
 # the NUnit console is copied beside the tests so that Application.StartupPath is their folder
 dotnet build src/App.vbproj
 dotnet build tests/FireAlarm.Tests/FireAlarm.Tests.vbproj
+# stand-in modem lines for the panel stand-in's pty (stubs/ptymodem.c), preloaded into Mono
+mkdir -p stubs/bin && cc -shared -fPIC -o stubs/bin/libptymodem.so stubs/ptymodem.c -ldl
+export LD_PRELOAD="$PWD/stubs/bin/libptymodem.so"
 (cd tests/FireAlarm.Tests/bin/Debug/net48 && timeout 600 xvfb-run -a -s "-screen 0 1280x1024x24" \
   sh -c 'evilwm 2>/dev/null & mono nunit3-console.exe FireAlarm.Tests.dll --inprocess --noresult')

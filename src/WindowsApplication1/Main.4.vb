@@ -281,7 +281,6 @@ Partial Public Class Main
         End If
 
         Timer1.Enabled = True
-        TextBox1.Text = TextBox1.Text + logtext
         logtext = ""
     End Sub
 
@@ -289,6 +288,35 @@ Partial Public Class Main
         Stutus.BackgroundImage = My.Resources.Red_duoisan
         Stutus.Text = "FIRE"
         system_alarm_1(ComboBox3.Text)
+    End Sub
+
+    ''' <summary>
+    ''' RESET: returns the whole display to the normal state, as a SYSTEM NORMAL message does.
+    ''' </summary>
+    Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
+        system_normal_1()
+        firt_alarm = False
+    End Sub
+
+    ''' <summary>
+    ''' Turns the siren off or on again: Timer1_Tick stops the sound while mute is set. The button
+    ''' shows its designer image while muted and soud_unmute otherwise.
+    ''' </summary>
+    Private Sub Cbutton2_Click(sender As Object, e As EventArgs) Handles Cbutton2.Click
+        mute = Not mute
+        If mute = True Then
+            Cbutton2.BackgroundImage = CType(New System.ComponentModel.ComponentResourceManager(GetType(Main)).GetObject("Cbutton2.BackgroundImage"), System.Drawing.Image)
+        Else
+            Cbutton2.BackgroundImage = My.Resources.soud_unmute
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Clicking detector D013 raises its alarm on the display, as the Test button does for a chosen
+    ''' address.
+    ''' </summary>
+    Private Sub D013_Click(sender As Object, e As EventArgs) Handles D013.Click
+        system_alarm_1(D013.Name)
     End Sub
 
 #Region "load thanh phần"

@@ -1,0 +1,156 @@
+Imports System.Diagnostics
+Imports WindowsApplication1
+
+''' <summary>
+''' Jobs F3 (port settings), F4 (alarm), F5 (system normal), F6 (log), F8 (RESET, sound, D013) and
+''' F9 (test alarm) on the running monitor, with the panel stand-in (stubs/panel.py) on a pty.
+''' </summary>
+<TestFixture>
+Public Class PanelTests
+    Private Shared ReadOnly Red As Color = My.Resources.Red_duoisan.GetPixel(0, 0)
+
+    Private Shared Function IsRed(c As Control) As Boolean
+        Return c.BackgroundImage IsNot Nothing AndAlso DirectCast(c.BackgroundImage, Bitmap).GetPixel(0, 0) = Red
+    End Function
+
+    Private Shared Function Floors(m As Main) As Boolean()
+        Return {m.alarmtang1, m.alarmtang2, m.alarmtang3, m.alarmtang4, m.alarmtang5}
+    End Function
+
+    ''' <summary>Clicks a button the way a user's click does, also one the designer keeps hidden.</summary>
+    Private Shared Sub Click(b As Control)
+        GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(b, {EventArgs.Empty})
+    End Sub
+
+    ''' <summary>Types a port name on the Settings page and presses Save; returns the message shown.</summary>
+    Private Shared Function Save(m As Main, port As String) As String
+        Dim before = Messages.Count
+        OnUi(Sub()
+                 m.Button7.PerformClick()
+                 m.ComboBox1.Text = port
+                 m.ComboBox2.Text = "9600"
+                 m.Button5.PerformClick()
+                 m.Button4.PerformClick()
+             End Sub)
+        Assert.That(WaitFor(Function() Messages.Count > before), [Is].True, "a message after Save")
+        SyncLock Messages
+            Return Messages(before)
+        End SyncLock
+    End Function
+
+    <Test>
+    Public Sub F4_F5_F6_PanelMessagesThroughThePort()
+        Dim m = MonitorApp.Main()
+        Dim dir = New IO.DirectoryInfo(TestContext.CurrentContext.TestDirectory)
+        Do Until IO.File.Exists(IO.Path.Combine(dir.FullName, "stubs", "panel.py")) : dir = dir.Parent : Loop
+        Dim panel = Process.Start(New ProcessStartInfo("python3", IO.Path.Combine(dir.FullName, "stubs", "panel.py")) With {
+            .UseShellExecute = False, .RedirectStandardInput = True, .RedirectStandardOutput = True})
+        Try
+            Dim port = panel.StandardOutput.ReadLine().Split(" "c).Last()
+            Assert.That(Save(m, port).Trim(), [Is].EqualTo("Đã lưu"))
+            Assert.That(OnUi(Function() m.SerialPort1.IsOpen AndAlso m.SerialPort1.PortName = port AndAlso My.Settings.comport = port), [Is].True, "F3: port stored and open")
+            OnUi(Sub() m.Tab1.SelectedIndex = 0)
+            Dim logBefore = OnUi(Function() m.TextBox1.Text)
+
+            panel.StandardInput.WriteLine("D045") : panel.StandardInput.Flush()
+            Dim sent = panel.StandardOutput.ReadLine().Substring("sent: ".Length)
+            Assert.That(WaitFor(Function() m.alarm(45), 10000), [Is].True, "D045 received")
+            OnUi(Sub()
+                     Assert.That(IsRed(m.D045) AndAlso IsRed(m.Stutus) AndAlso m.systemalarm, [Is].True, "marker and status red")
+                     Assert.That(Floors(m), [Is].EqualTo({False, False, True, False, False}))
+                 End Sub)
+            Assert.That(WaitFor(Function() m.Tab1.SelectedIndex = 2 AndAlso m.Tab1_Pasge3.ImageKey = "red_button1.png"), [Is].True, "floor 3 tab red and selected")
+            Assert.That(WaitFor(Function() Not m.D045.Visible, 3000) AndAlso WaitFor(Function() m.D045.Visible, 3000), [Is].True, "D045 blinks")
+            Assert.That(OnUi(Function() m.TextBox1.Text), [Is].EqualTo(logBefore & sent), "F6: the message once in the log")
+            OnUi(Sub() m.Tab1.SelectedIndex = 0)
+            Threading.Thread.Sleep(2200)
+            Assert.That(OnUi(Function() m.Tab1.SelectedIndex), [Is].EqualTo(0), "the tab is selected once")
+
+            panel.StandardInput.WriteLine("normal") : panel.StandardInput.Flush()
+            Dim normal = panel.StandardOutput.ReadLine().Substring("sent: ".Length)
+            Assert.That(WaitFor(Function() Not m.alarm(45), 10000), [Is].True, "SYSTEM NORMAL received")
+            Assert.That(WaitFor(Function() m.TextBox1.Text = logBefore & sent & normal), [Is].True, "F6: SYSTEM NORMAL in the log")
+            OnUi(Sub()
+                     m.Tab1.SelectedIndex = 2
+                     Assert.That(Not IsRed(m.D045) AndAlso m.D045.Visible AndAlso Not IsRed(m.Stutus) AndAlso Not m.systemalarm, [Is].True, "all normal")
+                     Assert.That(Floors(m), [Is].All.False)
+                     Assert.That(m.Tab1_Pasge3.ImageKey, [Is].EqualTo("Green_trentran.png"))
+                 End Sub)
+        Finally
+            panel.StandardInput.Close()
+            panel.WaitForExit(5000)
+            OnUi(Sub() m.SerialPort1.Close())
+        End Try
+    End Sub
+
+    <Test>
+    Public Sub F3_SaveWithAMissingPortShowsTheMessageAndGoesOn()
+        Dim m = MonitorApp.Main()
+        Assert.That(Save(m, "/dev/no-such-port"), Does.StartWith("Vào phần cài đặt để kiểm tra lại cổng Serial:"))
+        Assert.That(OnUi(Function() Not m.SerialPort1.IsOpen AndAlso My.Settings.comport = "/dev/no-such-port" AndAlso m.Timer1.Enabled), [Is].True)
+    End Sub
+
+    <Test>
+    Public Sub F8_D013RaisesItsAlarmAndResetReturnsToNormal()
+        Dim m = MonitorApp.Main()
+        OnUi(Sub()
+                 m.Button4.PerformClick()
+                 m.Tab1.SelectedIndex = 1
+                 m.D013.PerformClick()
+                 Assert.That(IsRed(m.D013) AndAlso m.alarm(13) AndAlso m.alarm_tang(0), [Is].True, "D013 in alarm")
+                 Assert.That(Floors(m), [Is].EqualTo({False, True, False, False, False}))
+             End Sub)
+        Assert.That(WaitFor(Function() m.Tab1_Pasge2.ImageKey = "red_button1.png" AndAlso Not m.D013.Visible, 3000), [Is].True, "floor 2 red, D013 blinks")
+        OnUi(Sub()
+                 Click(m.Button1)
+                 Assert.That(Not IsRed(m.D013) AndAlso m.D013.Visible AndAlso Not m.alarm(13) AndAlso Not m.alarm_tang(0), [Is].True, "D013 normal")
+                 Assert.That(Floors(m), [Is].All.False)
+                 Assert.That(m.Stutus.Text = "NORMAL" AndAlso Not IsRed(m.Stutus) AndAlso m.Stutus.Visible, [Is].True, "status normal")
+             End Sub)
+    End Sub
+
+    <Test>
+    Public Sub F8_SoundButtonTogglesMute()
+        Dim m = MonitorApp.Main()
+        OnUi(Sub()
+                 Dim unmuted = m.Cbutton2.BackgroundImage
+                 m.Cbutton2.PerformClick()
+                 Assert.That(m.mute AndAlso m.Cbutton2.BackgroundImage IsNot unmuted, [Is].True, "muted")
+                 m.Cbutton2.PerformClick()
+                 Assert.That(m.mute, [Is].False, "sound on again")
+             End Sub)
+    End Sub
+
+    ''' <summary>The Test button, and each code's marker and floor at the floors' boundaries.</summary>
+    <TestCase("D010", "D010", 1), TestCase("D011", "D011", 2), TestCase("D029", "D029", 2), TestCase("D030", "D030", 3),
+     TestCase("D048", "D048", 3), TestCase("D049", "D049", 4), TestCase("D067", "D067", 4), TestCase("D068", "D068", 5),
+     TestCase("D086", "D086", 5), TestCase("M120", "HSSD2", 2), TestCase("M139", "HSSD5", 5), TestCase("M140", "HSSD1_1", 1),
+     TestCase("M144", "HSSD1_1", 1), TestCase("M145", "HSSD1_2", 1), TestCase("M149", "HSSD1_2", 1)>
+    Public Sub F9_TestButtonAlarmsTheCodesMarkerAndFloor(code As String, marker As String, floor As Integer)
+        Dim m = MonitorApp.Main()
+        OnUi(Sub()
+                 Click(m.Button1)
+                 m.ComboBox3.Text = code
+                 Click(m.Button10)
+                 Dim red = m.Tab1.TabPages.Cast(Of TabPage).SelectMany(Function(p) p.Controls.Cast(Of Control)).Where(Function(c) TypeOf c Is Button AndAlso IsRed(c))
+                 Assert.That(red.Select(Function(c) c.Name), [Is].EqualTo({marker}))
+                 Assert.That(Floors(m).Select(Function(f, i) f = (i + 1 = floor)), [Is].All.True)
+                 Assert.That(m.Stutus.Text = "FIRE" AndAlso IsRed(m.Stutus), [Is].True, "status FIRE")
+                 Click(m.Button1)
+             End Sub)
+    End Sub
+
+    <TestCase("D087"), TestCase("D000"), TestCase("M150")>
+    Public Sub UnknownCodeChangesNoMarker(code As String)
+        Dim m = MonitorApp.Main()
+        OnUi(Sub()
+                 Click(m.Button1)
+                 m.ComboBox3.Text = code
+                 Click(m.Button10)
+                 Dim red = m.Tab1.TabPages.Cast(Of TabPage).SelectMany(Function(p) p.Controls.Cast(Of Control)).Where(Function(c) TypeOf c Is Button AndAlso IsRed(c))
+                 Assert.That(red, [Is].Empty)
+                 Assert.That(Floors(m), [Is].All.False)
+                 Click(m.Button1)
+             End Sub)
+    End Sub
+End Class
