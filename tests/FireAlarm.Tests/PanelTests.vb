@@ -48,6 +48,7 @@ Public Class PanelTests
         Try
             Dim port = panel.StandardOutput.ReadLine().Split(" "c).Last()
             Assert.That(Save(m, port).Trim(), [Is].EqualTo("Đã lưu"))
+            Assert.That(Save(m, port).Trim(), [Is].EqualTo("Đã lưu"), "Save closes the open port and opens it again")
             Assert.That(OnUi(Function() m.SerialPort1.IsOpen AndAlso m.SerialPort1.PortName = port AndAlso My.Settings.comport = port), [Is].True, "F3: port stored and open")
             OnUi(Sub() m.Tab1.SelectedIndex = 0)
             Dim logBefore = OnUi(Function() m.TextBox1.Text)
