@@ -94,7 +94,8 @@ namespace QUASAREN
             else
                 if (Convert.ToBoolean(Status & LinkStatus.Errors))
                 {
-                    Status &= ~LinkStatus.Errors;
+                    // A link with errors on either end keeps Errors and loses NoErrors.
+                    Status &= ~LinkStatus.NoErrors;
                     Application.Current.Dispatcher.BeginInvoke(new BackgroundChangeDelegate(BackgroundChange), Brushes.Pink);
                 }
                 else
