@@ -13,6 +13,11 @@ Public Class PanelTests
         Return c.BackgroundImage IsNot Nothing AndAlso DirectCast(c.BackgroundImage, Bitmap).GetPixel(0, 0) = Red
     End Function
 
+    ''' <summary>The floor tabs' markers that show the alarm image.</summary>
+    Private Shared Function RedMarkers(m As Main) As IEnumerable(Of Control)
+        Return m.Tab1.TabPages.Cast(Of TabPage).SelectMany(Function(p) p.Controls.Cast(Of Control)).Where(Function(c) TypeOf c Is Button AndAlso IsRed(c))
+    End Function
+
     Private Shared Function Floors(m As Main) As Boolean()
         Return {m.alarmtang1, m.alarmtang2, m.alarmtang3, m.alarmtang4, m.alarmtang5}
     End Function
@@ -133,7 +138,7 @@ Public Class PanelTests
                  Click(m.Button1)
                  m.ComboBox3.Text = code
                  Click(m.Button10)
-                 Dim red = m.Tab1.TabPages.Cast(Of TabPage).SelectMany(Function(p) p.Controls.Cast(Of Control)).Where(Function(c) TypeOf c Is Button AndAlso IsRed(c))
+                 Dim red = RedMarkers(m)
                  Assert.That(red.Select(Function(c) c.Name), [Is].EqualTo({marker}))
                  Assert.That(Floors(m).Select(Function(f, i) f = (i + 1 = floor)), [Is].All.True)
                  Assert.That(m.Stutus.Text = "FIRE" AndAlso IsRed(m.Stutus), [Is].True, "status FIRE")
@@ -148,7 +153,7 @@ Public Class PanelTests
                  Click(m.Button1)
                  m.ComboBox3.Text = code
                  Click(m.Button10)
-                 Dim red = m.Tab1.TabPages.Cast(Of TabPage).SelectMany(Function(p) p.Controls.Cast(Of Control)).Where(Function(c) TypeOf c Is Button AndAlso IsRed(c))
+                 Dim red = RedMarkers(m)
                  Assert.That(red, [Is].Empty)
                  Assert.That(Floors(m), [Is].All.False)
                  Click(m.Button1)
