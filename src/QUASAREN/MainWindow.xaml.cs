@@ -319,10 +319,12 @@ namespace QUASAREN
                             foreach (VisualDevice v in region.vDevices)
                             {
                                 v.RemoveFrom(map);
+                                int index = visualObjects.IndexOf(v);
                                 visualObjects.Remove(v);
                                 App.Config.Devices.Remove(v.device);
                                 App.Log.Add(LogLevel.Device, string.Format("Удалено устройство {0}", v.device.IP));
-                                i--;
+                                if (index >= 0 && index < i)
+                                    i--;
                             }
                             App.Regions.Remove(region);
                             App.Log.Add(LogLevel.Device, string.Format("Удален регион {0}", region.Title));

@@ -253,6 +253,17 @@ public class SnmpTests : IClassFixture<StandInAgent>
     }
 
     [Fact]
+    public void Properties_pages_find_the_device_values_in_their_lists()
+    {
+        var mux = NewMux();
+        Assert.True(SnmpController.SNMPReadWrite(mux.IP, mux.RSParameters, Rights.Read));
+        Assert.True(SnmpController.SNMPReadWrite(mux.IP, mux.RstpParameters, Rights.Read));
+
+        foreach (var (p, position) in new[] { (Find(mux.RSParameters, "pRSBaudRate"), 3), (Find(mux.RSParameters, "pRSStopBits"), 0), (Find(mux.RstpParameters, "pRstpPriority"), 8) })
+            Assert.Equal(position, p.Converter.Convert(p.CurrentValue, typeof(int), null, null));
+    }
+
+    [Fact]
     public void Set_date_and_time_writes_the_clock_of_this_computer()
     {
         var mux = NewMux();
