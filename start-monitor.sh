@@ -12,4 +12,4 @@ cd src/bin/Debug/net48
 if [ -n "${DISPLAY:-}" ]; then
   exec mono App.exe
 fi
-exec xvfb-run -a -s "-screen 0 1280x1024x24" sh -c 'evilwm 2>/dev/null & exec mono App.exe'
+exec xvfb-run -a -s "-screen 0 1280x1024x24" sh -c 'evilwm -fn fixed 2>/dev/null & exec mono App.exe'

@@ -15,4 +15,4 @@ dotnet build tests/FireAlarm.Tests/FireAlarm.Tests.vbproj
 mkdir -p stubs/bin && cc -shared -fPIC -o stubs/bin/libptymodem.so stubs/ptymodem.c -ldl
 export LD_PRELOAD="$PWD/stubs/bin/libptymodem.so"
 (cd tests/FireAlarm.Tests/bin/Debug/net48 && timeout 600 xvfb-run -a -s "-screen 0 1280x1024x24" \
-  sh -c 'evilwm 2>/dev/null & mono nunit3-console.exe FireAlarm.Tests.dll --inprocess --noresult')
+  sh -c 'evilwm -fn fixed 2>/dev/null & mono nunit3-console.exe FireAlarm.Tests.dll --inprocess --noresult')
