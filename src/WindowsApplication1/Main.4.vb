@@ -113,20 +113,20 @@ Partial Public Class Main
     ''' XOn/XOff flow control, which must match the panel's output.
     ''' </summary>
     Sub Commportsetup()
-        With SerialPort1
-            .PortName = My.Settings.comport
-            ' The speed setting must be numeric text. CInt runs before the Try, so a bad value is
-            ' not reported by the message below.
-            .BaudRate = CInt(My.Settings.speed)
-            .DataBits = 7
-            .Parity = IO.Ports.Parity.None
-            .StopBits = IO.Ports.StopBits.One
-            .Handshake = IO.Ports.Handshake.XOnXOff
-        End With
-
-        ' A failure to open only shows a message. The port stays closed and no data events arrive
-        ' until the settings are saved again.
+        ' A failure to apply the settings or to open only shows a message. The port stays closed
+        ' and no data events arrive until the settings are saved again.
         Try
+            With SerialPort1
+                .PortName = My.Settings.comport
+                ' The speed setting must be numeric text. A bad value, like an empty port name, is
+                ' reported by the message below.
+                .BaudRate = CInt(My.Settings.speed)
+                .DataBits = 7
+                .Parity = IO.Ports.Parity.None
+                .StopBits = IO.Ports.StopBits.One
+                .Handshake = IO.Ports.Handshake.XOnXOff
+            End With
+
             SerialPort1.Open()
             SerialPort1.RtsEnable = True
             MessageBox.Show(" Đã lưu ")
@@ -147,36 +147,39 @@ Partial Public Class Main
         ' Waits one second so the rest of the panel message can reach the buffer before
         ' ReadExisting takes what is there.
         Threading.Thread.Sleep(1000)
+        ' ReadExisting empties the input buffer, so the next event starts from new data; bytes
+        ' that arrive after it wait for that event.
         Dim str = SerialPort1.ReadExisting()
         Dim palm As String
         Dim pccc As String
-        ' Clears the input buffer so the next event starts from new data rather than the tail of
-        ' this read.
-        SerialPort1.DiscardInBuffer()
-        DataInCom = DataInCom + str
-        logtext = logtext + DataInCom
-        palm = Strings.Left(str, 5)
-        ' The last four characters of the raw read, including any line ending, are what
-        ' system_alarm_1 receives.
-        pccc = Strings.Right(str, 4)
-        Dim S_normal As String
-        ' Mid is 1-based, so this takes characters 42 to 54, exactly the 13 letters of "SYSTEM
-        ' NORMAL". A read shorter than 42 characters gives an empty string and never matches.
-        S_normal = Mid(str, 42, 13)
-        If palm = "ALARM" Then
-            system_alarm_1(pccc)
-            Stutus.BackgroundImage = My.Resources.Red_duoisan
-            systemalarm = True
-            firt_alarm = True
-        End If
-        ' Checked after the ALARM test, not instead of it. If one read matches both, the normal
-        ' branch runs last and the screen ends up green.
-        If S_normal = "SYSTEM NORMAL" Then
-            system_normal_1()
-            Stutus.BackgroundImage = My.Resources.gr
-            systemalarm = False
-            firt_alarm = False
-        End If
+        ' This event runs on a thread of the port, while the log text and the controls belong to
+        ' the form's thread: the rest runs there (Invoke), between two timer ticks.
+        Me.Invoke(New MethodInvoker(Sub()
+            DataInCom = DataInCom + str
+            logtext = logtext + DataInCom
+            palm = Strings.Left(str, 5)
+            ' The last four characters of the raw read, including any line ending, are what
+            ' system_alarm_1 receives.
+            pccc = Strings.Right(str, 4)
+            Dim S_normal As String
+            ' Mid is 1-based, so this takes characters 42 to 54, exactly the 13 letters of "SYSTEM
+            ' NORMAL". A read shorter than 42 characters gives an empty string and never matches.
+            S_normal = Mid(str, 42, 13)
+            If palm = "ALARM" Then
+                system_alarm_1(pccc)
+                Stutus.BackgroundImage = My.Resources.Red_duoisan
+                systemalarm = True
+                firt_alarm = True
+            End If
+            ' Checked after the ALARM test, not instead of it. If one read matches both, the normal
+            ' branch runs last and the screen ends up green.
+            If S_normal = "SYSTEM NORMAL" Then
+                system_normal_1()
+                Stutus.BackgroundImage = My.Resources.gr
+                systemalarm = False
+                firt_alarm = False
+            End If
+        End Sub))
     End Sub
 
 

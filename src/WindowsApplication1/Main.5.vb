@@ -20,9 +20,10 @@ Partial Public Class Main
             ' M codes alike.
             alarm_tang(0) = True
             Stutus.BackgroundImage = Global.My.Resources.Resources.Red_duoisan
-            ' D001 is reset to the gr image on every call. Because the Select runs afterwards, a
-            ' "D001" code repaints it red, and every other code leaves it showing gr.
-            D001.BackgroundImage = Global.My.Resources.Resources.gr
+            ' D001 is reset to the gr image on every call while its own alarm is not set. Because
+            ' the Select runs afterwards, a "D001" code repaints it red, and a D001 in alarm stays
+            ' red whatever code follows.
+            If Not alarm(1) Then D001.BackgroundImage = Global.My.Resources.Resources.gr
         End If
         ' Matching is on the whole code string and is case sensitive. A code with no Case changes
         ' no detector or HSSD image and sets no flag here. The zone scan below still runs over

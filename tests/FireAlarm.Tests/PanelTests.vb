@@ -27,13 +27,13 @@ Public Class PanelTests
         GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(b, {EventArgs.Empty})
     End Sub
 
-    ''' <summary>Types a port name on the Settings page and presses Save; returns the message shown.</summary>
-    Private Shared Function Save(m As Main, port As String) As String
+    ''' <summary>Types a port name and speed on the Settings page and presses Save; returns the message shown.</summary>
+    Private Shared Function Save(m As Main, port As String, Optional speed As String = "9600") As String
         Dim before = Messages.Count
         OnUi(Sub()
                  m.Button7.PerformClick()
                  m.ComboBox1.Text = port
-                 m.ComboBox2.Text = "9600"
+                 m.ComboBox2.Text = speed
                  m.Button5.PerformClick()
                  m.Button4.PerformClick()
              End Sub)
@@ -46,6 +46,8 @@ Public Class PanelTests
     <Test>
     Public Sub F4_F5_F6_PanelMessagesThroughThePort()
         Dim m = MonitorApp.Main()
+        ' Controls touched from the port's thread throw, as .NET's debugging check does.
+        Control.CheckForIllegalCrossThreadCalls = True
         Dim dir = New IO.DirectoryInfo(TestContext.CurrentContext.TestDirectory)
         Do Until IO.File.Exists(IO.Path.Combine(dir.FullName, "stubs", "panel.py")) : dir = dir.Parent : Loop
         Dim panel = Process.Start(New ProcessStartInfo("python3", IO.Path.Combine(dir.FullName, "stubs", "panel.py")) With {
@@ -86,6 +88,7 @@ Public Class PanelTests
             panel.StandardInput.Close()
             panel.WaitForExit(5000)
             OnUi(Sub() m.SerialPort1.Close())
+            Control.CheckForIllegalCrossThreadCalls = False
         End Try
     End Sub
 
@@ -94,6 +97,7 @@ Public Class PanelTests
         Dim m = MonitorApp.Main()
         Assert.That(Save(m, "/dev/no-such-port"), Does.StartWith("Vào phần cài đặt để kiểm tra lại cổng Serial:"))
         Assert.That(OnUi(Function() Not m.SerialPort1.IsOpen AndAlso My.Settings.comport = "/dev/no-such-port" AndAlso m.Timer1.Enabled), [Is].True)
+        Assert.That(Save(m, "/dev/no-such-port", "abc"), Does.StartWith("Vào phần cài đặt để kiểm tra lại cổng Serial:"), "a speed that is not a number")
     End Sub
 
     <Test>
@@ -142,6 +146,20 @@ Public Class PanelTests
                  Assert.That(red.Select(Function(c) c.Name), [Is].EqualTo({marker}))
                  Assert.That(Floors(m).Select(Function(f, i) f = (i + 1 = floor)), [Is].All.True)
                  Assert.That(m.Stutus.Text = "FIRE" AndAlso IsRed(m.Stutus), [Is].True, "status FIRE")
+                 Click(m.Button1)
+             End Sub)
+    End Sub
+
+    <Test>
+    Public Sub F4_DetectorOneStaysRedWhenAnotherCodeFollows()
+        Dim m = MonitorApp.Main()
+        OnUi(Sub()
+                 Click(m.Button1)
+                 For Each code In {"D001", "D045"}
+                     m.ComboBox3.Text = code
+                     Click(m.Button10)
+                 Next
+                 Assert.That(RedMarkers(m).Select(Function(c) c.Name), [Is].EquivalentTo({"D001", "D045"}))
                  Click(m.Button1)
              End Sub)
     End Sub
