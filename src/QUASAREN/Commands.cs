@@ -50,7 +50,9 @@ namespace QUASAREN
 
             LposUpdate = new RoutedUICommand("Обновление ПО", "Обновление ПО", typeof(@Commands));
 
+            CreateRegion = new RoutedUICommand("Создать регион", "Создать регион", typeof(@Commands));
             ShowRegion = new RoutedUICommand("Раскрыть регион", "Раскрыть регион", typeof(@Commands));
+            HideRegion = new RoutedUICommand("Свернуть регион", "Свернуть регион", typeof(@Commands));
 
             // The E1 and Ethernet mode commands share texts such as "Power Down" and "Listen", as
             // does Listen above. WPF routes by object identity, so handlers must bind to the exact

@@ -1,6 +1,7 @@
 using System;
 using System.Collections.Generic;
 using System.IO;
+using System.Net;
 using System.Runtime.Serialization;
 using System.Security.Permissions;
 using System.Windows;
@@ -50,6 +51,34 @@ namespace QUASAREN
 			info.AddValue("MapBackground", MapBackground);
 			info.AddValue("ZoomFactor", ZoomFactor);
 			info.AddValue("MapSize", MapSize);
+		}
+	}
+
+	/// <summary>
+	/// Lets a map file create only the types a map holds: the program's own, enums and primitive
+	/// values, strings, addresses, picture streams, points, sizes, lists and arrays of these, and
+	/// the holder of a stored Type. Any other type stops the reading with a SerializationException.
+	/// </summary>
+	public class MapBinder : SerializationBinder
+	{
+		private static readonly Type[] MapTypes = { typeof(string), typeof(IPAddress), typeof(MemoryStream), typeof(Point), typeof(Size), typeof(List<>) };
+
+		public override Type BindToType(string assemblyName, string typeName)
+		{
+			Type type = Type.GetType(typeName + ", " + assemblyName);
+			if (type == null || !IsMapType(type))
+				throw new SerializationException("Тип не из файла карты: " + typeName);
+			return type;
+		}
+
+		private static bool IsMapType(Type type)
+		{
+			if (type.IsArray)
+				return IsMapType(type.GetElementType());
+			if (type.IsGenericType)
+				return Array.IndexOf(MapTypes, type.GetGenericTypeDefinition()) >= 0 && Array.TrueForAll(type.GetGenericArguments(), IsMapType);
+			return type.IsPrimitive || type.IsEnum || type.Assembly == typeof(Config).Assembly ||
+				Array.IndexOf(MapTypes, type) >= 0 || type.FullName == "System.UnitySerializationHolder";
 		}
 	}
 }

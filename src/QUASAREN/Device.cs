@@ -141,20 +141,22 @@ namespace QUASAREN
                 Status = DeviceStatus.Offline;
                 return;
             }
-            Ping pingSender = new Ping();
+            // The pinger holds native resources: it is released after each ping.
+            using (Ping pingSender = new Ping())
+            {
+                PingOptions options = new PingOptions() { DontFragment = true };
 
-            PingOptions options = new PingOptions() { DontFragment = true };
+                // Create a buffer of 32 bytes of data to be transmitted. 
+                string data = "01234567890123456789012345678901";
+                byte[] buffer = Encoding.ASCII.GetBytes(data);
+                // Send is synchronous, so each call can block the calling thread for up to 500 ms.
+                int timeout = 500;
 
-            // Create a buffer of 32 bytes of data to be transmitted. 
-            string data = "01234567890123456789012345678901";
-            byte[] buffer = Encoding.ASCII.GetBytes(data);
-            // Send is synchronous, so each call can block the calling thread for up to 500 ms.
-            int timeout = 500;
+                PingReply reply = pingSender.Send(IP, timeout, buffer, options);
 
-            PingReply reply = pingSender.Send(IP, timeout, buffer, options);
-
-            // Any reply other than Success, including a timeout, counts as Disconnected.
-            Status = (reply.Status == IPStatus.Success) ? DeviceStatus.Connected : DeviceStatus.Disconnected;
+                // Any reply other than Success, including a timeout, counts as Disconnected.
+                Status = (reply.Status == IPStatus.Success) ? DeviceStatus.Connected : DeviceStatus.Disconnected;
+            }
         }
 
 

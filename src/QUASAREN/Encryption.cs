@@ -90,7 +90,12 @@ namespace QUASAREN
                     {
                         try
                         {
-                            cryptoStream.Read(plainText, 0, plainText.Length);
+                            // The padding makes the plain text shorter than the cipher text: it
+                            // keeps only the bytes read, which may take several reads.
+                            int count = 0, read;
+                            while ((read = cryptoStream.Read(plainText, count, plainText.Length - count)) > 0)
+                                count += read;
+                            Array.Resize(ref plainText, count);
                             memoryStream.Close();
                             cryptoStream.Close();
                         }

@@ -142,6 +142,9 @@ namespace QUASAREN
 
         public void RemoveFrom(Canvas map)
         {
+            // The ports outlive the link: it stops following their state.
+            VPort1.Port.LinkStateChanged -= Port_LinkStateChanged;
+            VPort2.Port.LinkStateChanged -= Port_LinkStateChanged;
             map.Children.Remove(line);
         }
     }

@@ -71,9 +71,9 @@ namespace QUASAREN
 
         public void Add(LogLevel level, string message, Brush notification)
         {
-            // Reports are only appended, so index 0 is always the oldest and is the one dropped
-            // once MaxLogSize is reached.
-            if (Table.Count == Settings.Default.MaxLogSize)
+            // Reports are only appended, so index 0 is always the oldest and the first dropped
+            // once MaxLogSize is reached, also after the setting was lowered.
+            while (Table.Count >= Settings.Default.MaxLogSize)
                 Table.RemoveAt(0);
             Table.Add(new Report(level, message, notification));
             OnPropertyChanged("ShowLog");

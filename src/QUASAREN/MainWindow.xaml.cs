@@ -86,8 +86,12 @@ namespace QUASAREN
             else
                 message = string.Format("Non CLS exception: Type={0}, String={1}",
                     e.ExceptionObject.GetType(), e.ExceptionObject);
-            ErrorReport er = new ErrorReport(message);
-            er.ShowDialog();
+            // The report is a window of the UI thread, whichever thread failed.
+            Application.Current.Dispatcher.Invoke(new Action(() =>
+            {
+                ErrorReport er = new ErrorReport(message);
+                er.ShowDialog();
+            }));
         }
 
         #region Map events
@@ -154,6 +158,18 @@ namespace QUASAREN
                 RECT scrolBounds = new RECT((int)p.X, (int)p.Y, (int)(p.X + scrollViewer.ViewportWidth), (int)(p.Y + scrollViewer.ViewportHeight));
 
                 ClipCursor(ref scrolBounds);
+            }
+        }
+
+        /// <summary>
+        /// Escape cancels a drag with no Drop, so the cursor is released and the move ends here.
+        /// </summary>
+        private void Map_QueryContinueDrag(object sender, QueryContinueDragEventArgs e)
+        {
+            if (e.EscapePressed)
+            {
+                move = false;
+                UnClipCursor();
             }
         }
 
@@ -318,6 +334,7 @@ namespace QUASAREN
                         {
                             foreach (VisualDevice v in region.vDevices)
                             {
+                                RemoveLink(v.device);
                                 v.RemoveFrom(map);
                                 int index = visualObjects.IndexOf(v);
                                 visualObjects.Remove(v);
@@ -405,6 +422,9 @@ namespace QUASAREN
 
         public void FindDevice()
         {
+            // Find next before any search has nothing to find.
+            if (FindText == null)
+                return;
             int i = 0;
             for (int j = findIndex; j < findIndex + visualObjects.Count; j++)
             {
@@ -571,6 +591,12 @@ namespace QUASAREN
 
         private void port_StateChanged(object sender, EventArgs e)
         {
+            // Monitoring raises this on its own thread: the map's lists are read on the UI thread.
+            if (!Dispatcher.CheckAccess())
+            {
+                Dispatcher.BeginInvoke(new EventHandler(port_StateChanged), sender, e);
+                return;
+            }
             Port port1 = (Port)sender;
             VPort vPort1 = FindPort(port1.IP, port1.Type, (int)port1.Number);
             if (vPort1 != null)
@@ -606,6 +632,8 @@ namespace QUASAREN
             {
                 if (ex.Message == "UDP port busy" && ex.Source == "Snmp Manager session")
                     this.Close();
+                else
+                    App.Log.Add(LogLevel.Program, string.Format("Ошибка запуска приема трапов: {0}", ex.Message));
             }
             App.Log.Add(LogLevel.Program, "Запуск приложения");
 
@@ -634,11 +662,12 @@ namespace QUASAREN
         private void Window_Closing(object sender, System.ComponentModel.CancelEventArgs cancelEventArgs)
         {
             Properties.Settings.Default.WindowPosition = RestoreBounds;
-            Properties.Settings.Default.Save();
             if (App.Config.IsChanged)
                 if (MessageBox.Show(this, "Конфигурация была изменена. Сохранить изменения?", "Сохранить изменения?",
                     MessageBoxButton.YesNo, MessageBoxImage.Question) == MessageBoxResult.Yes)
                     SaveCommand_Executed(null, null);
+            // Saved last, so that a map saved just above is the last map.
+            Properties.Settings.Default.Save();
         }
 
         #region File Shortcuts
@@ -673,7 +702,8 @@ namespace QUASAREN
             {
                 using (FileStream stream = new FileStream(fileName, FileMode.Open))
                 {
-                    BinaryFormatter formatter = new BinaryFormatter();
+                    // Only the types a map holds may be created from the file (MapBinder).
+                    BinaryFormatter formatter = new BinaryFormatter { Binder = new MapBinder() };
                     try
                     {
                         cfg = (Config)formatter.Deserialize(stream);
@@ -706,6 +736,8 @@ namespace QUASAREN
 
                 MapBackgroundFromStream();
 
+                // The saved zoom applies to the map's size at zoom 0, as New sets it.
+                map.Height = map.Width = 2000;
                 double a = Math.Pow(1.25, App.Config.ZoomFactor);
                 map.Height *= a;
                 map.Width *= a;

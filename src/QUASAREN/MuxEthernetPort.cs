@@ -13,7 +13,7 @@ namespace QUASAREN
 {
     /// <summary>
     /// Saved and restored through the custom constructor and GetObjectData below. Only the status,
-    /// RSTP and counter lists and the remote link are written there.
+    /// RSTP and counter lists and the remote link are written there; the other lists are rebuilt.
     /// </summary>
     [Serializable]
     public class MuxEthernetPort : EthernetPort
@@ -339,6 +339,12 @@ namespace QUASAREN
             destinationIp = (IPAddress) info.GetValue("ethDestinationIP", typeof (IPAddress));
             // destinationIP can come back null for a port that was never linked.
             destinationPort = info.GetInt32("ethDestinationPort");
+            // The IGMP, DHCP and security lists are not stored: they are built anew for this port
+            // number, as the constructor builds them.
+            var built = new MuxEthernetPort(null, Type, Number);
+            IgmpParameters = built.IgmpParameters;
+            DhcpParameters = built.DhcpParameters;
+            SecurityParameters = built.SecurityParameters;
         }
 
         [SecurityPermission(SecurityAction.Demand, SerializationFormatter = true)]

@@ -13,6 +13,6 @@ namespace QUASAREN
         Sfp10G = 32,
         SfpNo = 64,
         SfpNoLink = 256,
-        Unknown = 257
+        Unknown = 512
     }
 }

@@ -152,6 +152,16 @@ namespace QUASAREN {
                 CentralPort.Height = 20;
                 CentralPort.Width = 20;
 
+                // A picture is shown in the small view only, whose port cells are 10 wide without
+                // it; the other views set their own width after this.
+                foreach (RowDefinition rd in portsGrid.RowDefinitions) {
+                    rd.Height = new GridLength(10);
+                }
+                foreach (ColumnDefinition cd in portsGrid.ColumnDefinitions) {
+                    if (cd.Width.Value != 5)
+                        cd.Width = new GridLength(10);
+                }
+
                 deleteBackgroundImageMenuItem.CommandTarget = null;
             }
         }
@@ -183,6 +193,13 @@ namespace QUASAREN {
             portsGrid = new Grid();
             portsGrid.RowDefinitions.Add(new RowDefinition() { Height = portWidth });
             portsGrid.RowDefinitions.Add(new RowDefinition() { Height = portWidth });
+
+            portsGrid.ColumnDefinitions.Add(new ColumnDefinition() { Width = portWidth });
+            portsGrid.ColumnDefinitions.Add(new ColumnDefinition() { Width = portWidth });
+            portsGrid.ColumnDefinitions.Add(new ColumnDefinition() { Width = portWidth });
+            portsGrid.ColumnDefinitions.Add(new ColumnDefinition() { Width = portWidth });
+
+            portsGrid.ColumnDefinitions.Add(new ColumnDefinition() { Width = portsSpace });
 
             portsGrid.ColumnDefinitions.Add(new ColumnDefinition() { Width = portWidth });
             portsGrid.ColumnDefinitions.Add(new ColumnDefinition() { Width = portWidth });
@@ -374,9 +391,10 @@ namespace QUASAREN {
 
         private void InitializeMuxPorts() {
             // When no Ethernet ports beyond the eighth exist, columns are trimmed to fit the E1
-            // ports: 9 columns plus 10 for each full 16 E1 ports, e.g. 32 E1 ports keep 29.
+            // ports: 9 columns plus 10 for each full 16 E1 ports, at most all 26, e.g. 16 E1 ports
+            // keep 19 and 32 keep all.
             if ((((Mux)device).EthMask & 0xff00) == 0) {
-                int maxE = 9 + ((Mux)device).E1Num / 16 * 10;
+                int maxE = Math.Min(9 + ((Mux)device).E1Num / 16 * 10, portsGrid.ColumnDefinitions.Count);
                 int count = portsGrid.ColumnDefinitions.Count - maxE;
                 portsGrid.ColumnDefinitions.RemoveRange(maxE, count);
             }

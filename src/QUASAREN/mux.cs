@@ -37,7 +37,7 @@ namespace QUASAREN
         private readonly Parameter pHardwareVersion = new Parameter("pHardwareVersion",
             typeof(string), new uint[]{1, 3, 6, 1, 4, 1, 18, 2, 1, 1, 1});
 
-        private readonly Parameter pSoftwareVersion = new Parameter("pSoftwareVersion",
+        private Parameter pSoftwareVersion = new Parameter("pSoftwareVersion",
             typeof(string), new uint[]{1, 3, 6, 1, 4, 1, 18, 2, 1, 1, 3});
 
         public string SoftwareVersion
@@ -51,14 +51,14 @@ namespace QUASAREN
         /// </summary>
         public DateTime SoftwareDate { get; private set; }
 
-        public readonly Parameter pSystemID = new Parameter("pSystemID",
+        public Parameter pSystemID = new Parameter("pSystemID",
             typeof(string), new uint[]{1, 3, 6, 1, 4, 1, 18, 2, 1, 1, 7});
 
         #endregion
 
         #region IP Parameters
 
-        private readonly Parameter pIP = new Parameter("pIP",
+        private Parameter pIP = new Parameter("pIP",
             typeof(IPAddress), new uint[]{1, 3, 6, 1, 4, 1, 18, 2, 1, 3, 2}, Convertors.IPConverter);
 
         #endregion
@@ -361,15 +361,17 @@ namespace QUASAREN
 
         private void pSoftwareVersion_ValueChanged(object sender, EventArgs e)
         {
-            // The pattern matches only letters, digits and spaces between the brackets, so a date
-            // written with dots, slashes or dashes does not match.
-            Regex reg = new Regex(@"\([a-zA-Z0-9 ]*\)");
+            // The pattern matches letters, digits, spaces, dots, slashes and dashes between the
+            // brackets.
+            Regex reg = new Regex(@"\([a-zA-Z0-9 ./-]*\)");
             string version = (string)pSoftwareVersion.CurrentValue;
             string date = reg.Match(version).Value.Trim(new char[] { '(', ')' });
-            // The date is the text inside the first parenthesised group of the version string,
-            // taken from letters, digits and spaces only, so a version such as "2.1 (12 Mar 2014)"
-            // yields "12 Mar 2014" before it is parsed.
-            SoftwareDate = DateTime.Parse(date);
+            // The date is the text inside the first parenthesised group of the version string, so
+            // a version such as "2.1 (12 Mar 2014)" yields "12 Mar 2014" before it is parsed. A
+            // version without a date that parses leaves SoftwareDate as it was.
+            DateTime softwareDate;
+            if (DateTime.TryParse(date, out softwareDate))
+                SoftwareDate = softwareDate;
         }
 
         private void GetInfo()
@@ -661,11 +663,16 @@ namespace QUASAREN
 
         /// <summary>
         /// Event handlers are not serialised, so they are attached again once the object has been
-        /// deserialised; otherwise changes to IP and software version would not be noticed.
+        /// deserialised; otherwise changes to IP and software version would not be noticed. The
+        /// field initializers built new parameters, so the fields first take the restored ones that
+        /// the lists hold.
         /// </summary>
         [System.Runtime.Serialization.OnDeserialized]
         private void InitializeEvents(System.Runtime.Serialization.StreamingContext context)
         {
+            pIP = IPParameters.Find(p => p.Name == "pIP");
+            pSoftwareVersion = InfoParameters.Find(p => p.Name == "pSoftwareVersion");
+            pSystemID = InfoParameters.Find(p => p.Name == "pSystemID");
             InitializeEvents();
         }
 

@@ -82,7 +82,7 @@ public class ConverterTests
         { Convertors.RSBaudRateConverter, 8, Binding.DoNothing },
         { Convertors.PriorityModeConveter, 4, 0 },
         { Convertors.RSStopBitsConverter, 2, 2 },
-        { Convertors.ReportLevelConverter, true, true },
+        { Convertors.ReportLevelConverter, true, 1 },
     };
 
     [Theory, MemberData(nameof(FromScreen))]

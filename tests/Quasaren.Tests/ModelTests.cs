@@ -1,14 +1,43 @@
 using System;
 using System.Collections.Generic;
+using System.IO;
 using System.Linq;
 using System.Net;
+using System.Reflection;
+using System.Runtime.Serialization;
+using System.Runtime.Serialization.Formatters.Binary;
 using QUASAREN;
 using QUASAREN.Properties;
 using Xunit;
 
-// The model's own rules: device identity, the ping-driven port states, SFP links, the log filter.
+// The model's own rules: device identity, the ping-driven port states, SFP links, the log filter,
+// the map file and its passwords.
 public class ModelTests
 {
+    private static Parameter Find(IEnumerable<Parameter> list, string name)
+    {
+        return list.First(p => p.Name == name);
+    }
+
+    /// <summary>
+    /// Restores an object through its serialization constructor and OnDeserialized methods, as the
+    /// map's BinaryFormatter does (which can't write an IPAddress on .NET).
+    /// </summary>
+    private static T Restore<T>(T saved) where T : ISerializable
+    {
+        var info = new SerializationInfo(typeof(T), new FormatterConverter());
+        var context = new StreamingContext(StreamingContextStates.File);
+        saved.GetObjectData(info, context);
+        var restored = (T)Activator.CreateInstance(typeof(T), BindingFlags.Instance | BindingFlags.NonPublic, null, new object[] { info, context }, null);
+        var types = new List<Type>();
+        for (Type t = typeof(T); t != typeof(object); t = t.BaseType)
+            types.Insert(0, t);
+        foreach (MethodInfo m in types.SelectMany(t => t.GetMethods(BindingFlags.Instance | BindingFlags.Public | BindingFlags.NonPublic | BindingFlags.DeclaredOnly)))
+            if (m.IsDefined(typeof(OnDeserializedAttribute), false))
+                m.Invoke(restored, new object[] { context });
+        return restored;
+    }
+
     [Fact]
     public void Devices_with_one_address_are_one_device()
     {
@@ -81,11 +110,70 @@ public class ModelTests
             settings.LogLevel = LogLevel.Link | LogLevel.Program;
             Assert.Equal(new[] { "link down" }, shown());
             Assert.Equal(4, changed.Count(name => name == "ShowLog"));
+
+            settings.MaxLogSize = 1;
+            log.Add(LogLevel.Link, "link up");
+            Assert.Equal(new[] { "link up" }, shown());
         }
         finally
         {
             settings.LogLevel = level;
             settings.MaxLogSize = size;
         }
+    }
+
+    [Fact]
+    public void The_software_date_is_read_from_the_version_when_it_has_one()
+    {
+        var mux = new Mux(IPAddress.Parse("10.0.0.5"), 0x1, 0);
+        Parameter version = Find(mux.InfoParameters, "pSoftwareVersion");
+
+        version.CurrentValue = "1.0";
+        Assert.Equal(default(DateTime), mux.SoftwareDate);
+        version.CurrentValue = "2.2 (2014-03-12)";
+        Assert.Equal(new DateTime(2014, 3, 12), mux.SoftwareDate);
+    }
+
+    [Fact]
+    public void A_multiplexer_from_a_map_follows_its_restored_parameters()
+    {
+        var mux = Restore(new Mux(IPAddress.Parse("10.0.0.5"), 0x3, 1));
+        Find(mux.IPParameters, "pIP").CurrentValue = IPAddress.Parse("10.0.0.6");
+        Find(mux.InfoParameters, "pSoftwareVersion").CurrentValue = "2.2 (13 Mar 2014)";
+
+        Assert.Equal(IPAddress.Parse("10.0.0.6"), mux.IP);
+        Assert.Equal("2.2 (13 Mar 2014)", mux.SoftwareVersion);
+        Assert.Equal(new DateTime(2014, 3, 13), mux.SoftwareDate);
+        Assert.Same(Find(mux.InfoParameters, "pSystemID"), mux.pSystemID);
+
+        var port = Restore((MuxEthernetPort)mux.EthernetPorts[1]);
+        Assert.Equal(new[] { "pIgmpEnabled1", "pIgmpFastLeave1", "pMvrMode1" }, port.IgmpParameters.Select(p => p.Name));
+        Assert.Equal(new[] { "pDhcpRelay1", "pDhcpTrusted1" }, port.DhcpParameters.Select(p => p.Name));
+        Assert.Equal(new[] { "pSecurity", "pMacLimit" }, port.SecurityParameters.Select(p => p.Name));
+    }
+
+    [Fact]
+    public void A_map_file_opens_only_the_types_a_map_holds()
+    {
+        var opener = new BinaryFormatter { Binder = new MapBinder() };
+        Func<object, object> reopen = saved =>
+        {
+            var stream = new MemoryStream();
+            new BinaryFormatter().Serialize(stream, saved);
+            stream.Position = 0;
+            return opener.Deserialize(stream);
+        };
+
+        Assert.Equal(2, ((Config)reopen(new Config { ZoomFactor = 2 })).ZoomFactor);
+        Assert.Throws<SerializationException>(() => reopen(new System.Collections.Hashtable()));
+    }
+
+    [Fact]
+    public void Map_passwords_decrypt_to_the_bytes_encrypted()
+    {
+        var account = new EncryptionAuthentication("map password", 3, 256);
+        byte[] plain = System.Text.Encoding.ASCII.GetBytes("admin");
+
+        Assert.Equal(plain, Encryption.Decrypt(Encryption.Encrypt(plain, account, "SHA1"), account, "SHA1"));
     }
 }

@@ -31,7 +31,7 @@ namespace QUASAREN.Dialogs
                 case SaveLoadMode.Save:
                     Title = "Введите пароль шифрования";
                     labelHeader.Content = new TextBlock { Text = "Данный пароль требуется для шифрования паролей доступа на устройства", TextWrapping = TextWrapping.Wrap };
-                    textBoxPassword.Text = "admin";
+                    textBoxPassword.Text = null;
                     break;
                 default:
                     break;
@@ -65,8 +65,8 @@ namespace QUASAREN.Dialogs
         }
 
         /// <summary>
-        /// Selects all text when the box gains keyboard focus, so typing replaces the prefilled
-        /// password instead of appending to it.
+        /// Selects all text when the box gains keyboard focus, so typing replaces the password
+        /// already typed instead of appending to it.
         /// </summary>
         public void TextBox_SelectionChanged(object sender, RoutedEventArgs e)
         {

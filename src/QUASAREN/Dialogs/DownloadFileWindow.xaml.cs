@@ -40,9 +40,11 @@ namespace QUASAREN.Dialogs
                 // Match takes the span from the first "LPOS" to the last "zip",
                 // case-insensitively; with no match the name is empty.
                 var fileName = regex.Match(p[0]).Value;
-                if (fileName.IndexOfAny(Path.GetInvalidFileNameChars()) < 0)
+                if (fileName.Length > 0 && fileName.IndexOfAny(Path.GetInvalidFileNameChars()) < 0)
                 {
-                    // File.Move throws if a file with that name already exists.
+                    // A file of the same name from an earlier download is replaced (File.Move
+                    // throws if the name exists).
+                    File.Delete(fileName);
                     File.Move("tmp.zip", fileName);
                 }
             }

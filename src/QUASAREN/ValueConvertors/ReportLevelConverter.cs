@@ -22,9 +22,8 @@ namespace QUASAREN.ValueConvertors
         }
         public object ConvertBack(object value, Type targetType, object parameter, CultureInfo culture)
         {
-            // The flag comes back as a bool rather than an int level, so the other level bits are
-            // not rebuilt.
-            return ((bool)value);
+            // The flag comes back as the int level 1 or 0; the other level bits are not rebuilt.
+            return ((bool)value) ? 1 : 0;
         }
         #endregion
     }

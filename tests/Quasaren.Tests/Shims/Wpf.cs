@@ -13,6 +13,7 @@ namespace System.Windows
         public double Y { get; set; }
     }
 
+    [Serializable]
     public struct Size
     {
         public double Width { get; set; }
