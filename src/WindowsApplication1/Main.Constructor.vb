@@ -9,7 +9,7 @@ Partial Public Class Main
     ''' Holds 100 flags, all off at start; indexes outside 0-99 throw.
     ''' </summary>
     Public alarm As New BitArray(100, False)
-    Public hssd_alrm As New BitArray(50, False)
+    Public hssd_alarm As New BitArray(50, False)
     Public alarm_tang As New BitArray(10, False)
 
     Public Sub New()

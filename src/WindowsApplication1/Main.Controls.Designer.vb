@@ -30,7 +30,7 @@ Partial Class Main
     Friend WithEvents buttonimage As System.Windows.Forms.ImageList
     Friend WithEvents circle_button As System.Windows.Forms.ImageList
     Friend WithEvents Cbutton1 As WindowsApplication1.Cbutton
-    Friend WithEvents Stutus As WindowsApplication1.Cbutton
+    Friend WithEvents Status As WindowsApplication1.Cbutton
     Friend WithEvents Tab1 As System.Windows.Forms.TabControl
     Friend WithEvents Tab1_Pasge1 As System.Windows.Forms.TabPage
     Friend WithEvents Label13 As System.Windows.Forms.Label

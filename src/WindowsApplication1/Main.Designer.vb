@@ -26,7 +26,7 @@ Partial Public Class Main
         Me.GroupBox1 = New System.Windows.Forms.GroupBox()
         Me.Button1 = New System.Windows.Forms.Button()
         Me.buttonimage = New System.Windows.Forms.ImageList(Me.components)
-        Me.Stutus = New WindowsApplication1.Cbutton()
+        Me.Status = New WindowsApplication1.Cbutton()
         Me.Button3 = New System.Windows.Forms.Button()
         Me.Button2 = New System.Windows.Forms.Button()
         Me.Tab2_page2 = New System.Windows.Forms.TabPage()
@@ -499,7 +499,7 @@ Partial Public Class Main
         '
         Me.GroupBox1.BackColor = System.Drawing.Color.White
         Me.GroupBox1.Controls.Add(Me.Button1)
-        Me.GroupBox1.Controls.Add(Me.Stutus)
+        Me.GroupBox1.Controls.Add(Me.Status)
         Me.GroupBox1.Controls.Add(Me.Button3)
         Me.GroupBox1.Controls.Add(Me.Button2)
         Me.GroupBox1.Location = New System.Drawing.Point(6, 6)
@@ -527,24 +527,24 @@ Partial Public Class Main
         Me.buttonimage.ImageSize = New System.Drawing.Size(72, 37)
         Me.buttonimage.TransparentColor = System.Drawing.Color.Transparent
         '
-        'Stutus
+        'Status
         '
-        Me.Stutus.BackColor = System.Drawing.Color.Transparent
-        Me.Stutus.BackgroundImage = My.Resources.Resources.gr
-        Me.Stutus.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch
-        Me.Stutus.FlatAppearance.BorderColor = System.Drawing.Color.Gray
-        Me.Stutus.FlatAppearance.BorderSize = 0
-        Me.Stutus.FlatAppearance.MouseDownBackColor = System.Drawing.Color.Transparent
-        Me.Stutus.FlatAppearance.MouseOverBackColor = System.Drawing.Color.Transparent
-        Me.Stutus.FlatStyle = System.Windows.Forms.FlatStyle.Flat
-        Me.Stutus.Font = New System.Drawing.Font("Tahoma", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.Stutus.ForeColor = System.Drawing.Color.Navy
-        Me.Stutus.Location = New System.Drawing.Point(0, 2)
-        Me.Stutus.Name = "Stutus"
-        Me.Stutus.Size = New System.Drawing.Size(87, 92)
-        Me.Stutus.TabIndex = 29
-        Me.Stutus.Text = "NORMAL"
-        Me.Stutus.UseVisualStyleBackColor = False
+        Me.Status.BackColor = System.Drawing.Color.Transparent
+        Me.Status.BackgroundImage = My.Resources.Resources.gr
+        Me.Status.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch
+        Me.Status.FlatAppearance.BorderColor = System.Drawing.Color.Gray
+        Me.Status.FlatAppearance.BorderSize = 0
+        Me.Status.FlatAppearance.MouseDownBackColor = System.Drawing.Color.Transparent
+        Me.Status.FlatAppearance.MouseOverBackColor = System.Drawing.Color.Transparent
+        Me.Status.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.Status.Font = New System.Drawing.Font("Tahoma", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Status.ForeColor = System.Drawing.Color.Navy
+        Me.Status.Location = New System.Drawing.Point(0, 2)
+        Me.Status.Name = "Status"
+        Me.Status.Size = New System.Drawing.Size(87, 92)
+        Me.Status.TabIndex = 29
+        Me.Status.Text = "NORMAL"
+        Me.Status.UseVisualStyleBackColor = False
         '
         'Button3
         '

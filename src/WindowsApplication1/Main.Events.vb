@@ -19,7 +19,7 @@ Partial Public Class Main
         alarmtang1 = False
         alarmtang1 = False
         alarmtang1 = False
-        firt_alarm = False
+        first_alarm = False
         DataInCom = ""
         rs.FindAllControls(Me)
         Commportsetup()
@@ -167,17 +167,17 @@ Partial Public Class Main
             S_normal = Mid(str, 42, 13)
             If palm = "ALARM" Then
                 system_alarm_1(pccc)
-                Stutus.BackgroundImage = My.Resources.Red_duoisan
+                Status.BackgroundImage = My.Resources.Red_duoisan
                 systemalarm = True
-                firt_alarm = True
+                first_alarm = True
             End If
             ' Checked after the ALARM test, not instead of it. If one read matches both, the normal
             ' branch runs last and the screen ends up green.
             If S_normal = "SYSTEM NORMAL" Then
                 system_normal_1()
-                Stutus.BackgroundImage = My.Resources.gr
+                Status.BackgroundImage = My.Resources.gr
                 systemalarm = False
-                firt_alarm = False
+                first_alarm = False
             End If
         End Sub))
     End Sub
@@ -203,14 +203,14 @@ Partial Public Class Main
         ' matching floor decides the selected tab.
         If alarmtang1 = True Then
             Tab1_Pasge1.ImageKey = "red_button1.png"
-            If firt_alarm = True Then
+            If first_alarm = True Then
                 Tab1.SelectedIndex = 0
             End If
 
         End If
         If alarmtang2 = True Then
             Tab1_Pasge2.ImageKey = "red_button1.png"
-            If firt_alarm = True Then
+            If first_alarm = True Then
                 Tab1.SelectedIndex = 1
             End If
 
@@ -218,7 +218,7 @@ Partial Public Class Main
         End If
         If alarmtang3 = True Then
             Tab1_Pasge3.ImageKey = "red_button1.png"
-            If firt_alarm = True Then
+            If first_alarm = True Then
                 Tab1.SelectedIndex = 2
             End If
 
@@ -226,7 +226,7 @@ Partial Public Class Main
         End If
         If alarmtang4 = True Then
             Tab1_Pasge4.ImageKey = "red_button1.png"
-            If firt_alarm = True Then
+            If first_alarm = True Then
                 Tab1.SelectedIndex = 3
             End If
 
@@ -234,7 +234,7 @@ Partial Public Class Main
         End If
         If alarmtang5 = True Then
             Tab1_Pasge5.ImageKey = "red_button1.png"
-            If firt_alarm = True Then
+            If first_alarm = True Then
                 Tab1.SelectedIndex = 4
             End If
 
@@ -242,11 +242,11 @@ Partial Public Class Main
         End If
         ' Clearing this means the tab jumps to the alarming floor only once per ALARM message, not
         ' on every tick.
-        firt_alarm = False
+        first_alarm = False
         If systemalarm = True Then
 
 
-            Stutus.BackgroundImage = My.Resources.Red_duoisan
+            Status.BackgroundImage = My.Resources.Red_duoisan
 
 
 
@@ -288,8 +288,8 @@ Partial Public Class Main
     End Sub
 
     Private Sub Button10_Click(sender As Object, e As EventArgs) Handles Button10.Click
-        Stutus.BackgroundImage = My.Resources.Red_duoisan
-        Stutus.Text = "FIRE"
+        Status.BackgroundImage = My.Resources.Red_duoisan
+        Status.Text = "FIRE"
         system_alarm_1(ComboBox3.Text)
     End Sub
 
@@ -298,7 +298,7 @@ Partial Public Class Main
     ''' </summary>
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
         system_normal_1()
-        firt_alarm = False
+        first_alarm = False
     End Sub
 
     ''' <summary>
@@ -368,7 +368,7 @@ Partial Public Class Main
     ''' <summary>
     ''' Returns the whole display to the normal state: every detector and HSSD button gets its
     ''' normal image and is made visible, and all five floor flags and tab icons are reset. The
-    ''' status is shown as NORMAL, and the alarm and hssd_alrm arrays are cleared.
+    ''' status is shown as NORMAL, and the alarm and hssd_alarm arrays are cleared.
     ''' </summary>
     Sub system_normal_1()
 
@@ -570,19 +570,19 @@ Partial Public Class Main
         Tab1_Pasge4.ImageKey = "Green_trentran.png"
         Tab1_Pasge5.ImageKey = "Green_trentran.png"
         systemalarm = False
-        Stutus.Visible = True
-        Stutus.BackgroundImage = My.Resources.gr
+        Status.Visible = True
+        Status.BackgroundImage = My.Resources.gr
         ' Only index 0 of alarm_tang is reset here.
         alarm_tang(0) = False
-        Stutus.Text = "NORMAL"
+        Status.Text = "NORMAL"
 
         ' Loops over the array's own length, so it follows any change in the size of alarm.
         For i As Integer = 0 To alarm.Length - 1 Step 1
             alarm(i) = False
         Next i
 
-        For i As Integer = 0 To hssd_alrm.Length - 1 Step 1
-            hssd_alrm(i) = False
+        For i As Integer = 0 To hssd_alarm.Length - 1 Step 1
+            hssd_alarm(i) = False
         Next i
 
 

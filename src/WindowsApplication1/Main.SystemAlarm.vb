@@ -16,10 +16,10 @@ Partial Public Class Main
         ' InvalidCastException here, before any display change.
         i = Microsoft.VisualBasic.Right(dem, 3)
         If i > 0 Or i < 200 Then
-            ' This runs before the Select, so alarm_tang(0) and the Stutus image change for D and
+            ' This runs before the Select, so alarm_tang(0) and the Status image change for D and
             ' M codes alike.
             alarm_tang(0) = True
-            Stutus.BackgroundImage = Global.My.Resources.Resources.Red_duoisan
+            Status.BackgroundImage = Global.My.Resources.Resources.Red_duoisan
             ' D001 is reset to the gr image on every call while its own alarm is not set. Because
             ' the Select runs afterwards, a "D001" code repaints it red, and a D001 in alarm stays
             ' red whatever code follows.
@@ -292,91 +292,91 @@ Partial Public Class Main
 
 
             ' M codes never write alarm(i); here i is 120 or higher and falls outside the D range.
-            ' Each block of five codes maps to one HSSD image, one hssd_alrm slot and one zone
+            ' Each block of five codes maps to one HSSD image, one hssd_alarm slot and one zone
             ' flag: M120–M124 to HSSD2, slot 2, zone 2; M125–M129 to HSSD3, slot 3, zone 3;
             ' M130–M134 to HSSD4, slot 4, zone 4; M135–M139 to HSSD5, slot 5, zone 5.
             Case "M120"
                 HSSD2.BackgroundImage = Global.My.Resources.Resources.hssd_alarm
-                hssd_alrm(2) = True
+                hssd_alarm(2) = True
                 ' The zone flag is set directly, because the alarm scan below only covers D
                 ' detectors.
                 alarmtang2 = True
             Case "M121"
                 HSSD2.BackgroundImage = Global.My.Resources.Resources.hssd_alarm
-                hssd_alrm(2) = True
+                hssd_alarm(2) = True
                 alarmtang2 = True
             Case "M122"
                 HSSD2.BackgroundImage = Global.My.Resources.Resources.hssd_alarm
-                hssd_alrm(2) = True
+                hssd_alarm(2) = True
                 alarmtang2 = True
             Case "M123"
                 HSSD2.BackgroundImage = Global.My.Resources.Resources.hssd_alarm
-                hssd_alrm(2) = True
+                hssd_alarm(2) = True
                 alarmtang2 = True
             Case "M124"
                 HSSD2.BackgroundImage = Global.My.Resources.Resources.hssd_alarm
-                hssd_alrm(2) = True
+                hssd_alarm(2) = True
                 alarmtang2 = True
             Case "M125"
                 HSSD3.BackgroundImage = Global.My.Resources.Resources.hssd_alarm
-                hssd_alrm(3) = True
+                hssd_alarm(3) = True
                 alarmtang3 = True
             Case "M126"
                 HSSD3.BackgroundImage = Global.My.Resources.Resources.hssd_alarm
-                hssd_alrm(3) = True
+                hssd_alarm(3) = True
                 alarmtang3 = True
             Case "M127"
                 HSSD3.BackgroundImage = Global.My.Resources.Resources.hssd_alarm
-                hssd_alrm(3) = True
+                hssd_alarm(3) = True
                 alarmtang3 = True
             Case "M128"
                 HSSD3.BackgroundImage = Global.My.Resources.Resources.hssd_alarm
-                hssd_alrm(3) = True
+                hssd_alarm(3) = True
                 alarmtang3 = True
             Case "M129"
                 HSSD3.BackgroundImage = Global.My.Resources.Resources.hssd_alarm
-                hssd_alrm(3) = True
+                hssd_alarm(3) = True
                 alarmtang3 = True
             Case "M130"
                 HSSD4.BackgroundImage = Global.My.Resources.Resources.hssd_alarm
-                hssd_alrm(4) = True
+                hssd_alarm(4) = True
                 alarmtang4 = True
             Case "M131"
                 HSSD4.BackgroundImage = Global.My.Resources.Resources.hssd_alarm
-                hssd_alrm(4) = True
+                hssd_alarm(4) = True
                 alarmtang4 = True
             Case "M132"
                 HSSD4.BackgroundImage = Global.My.Resources.Resources.hssd_alarm
-                hssd_alrm(4) = True
+                hssd_alarm(4) = True
                 alarmtang4 = True
             Case "M133"
                 HSSD4.BackgroundImage = Global.My.Resources.Resources.hssd_alarm
-                hssd_alrm(4) = True
+                hssd_alarm(4) = True
                 alarmtang4 = True
             Case "M134"
                 HSSD4.BackgroundImage = Global.My.Resources.Resources.hssd_alarm
-                hssd_alrm(4) = True
+                hssd_alarm(4) = True
                 alarmtang4 = True
 
             Case "M135"
                 HSSD5.BackgroundImage = Global.My.Resources.Resources.hssd_alarm
-                hssd_alrm(5) = True
+                hssd_alarm(5) = True
                 alarmtang5 = True
             Case "M136"
                 HSSD5.BackgroundImage = Global.My.Resources.Resources.hssd_alarm
-                hssd_alrm(5) = True
+                hssd_alarm(5) = True
                 alarmtang5 = True
             Case "M137"
                 HSSD5.BackgroundImage = Global.My.Resources.Resources.hssd_alarm
-                hssd_alrm(5) = True
+                hssd_alarm(5) = True
                 alarmtang5 = True
             Case "M138"
                 HSSD5.BackgroundImage = Global.My.Resources.Resources.hssd_alarm
-                hssd_alrm(5) = True
+                hssd_alarm(5) = True
                 alarmtang5 = True
             Case "M139"
                 HSSD5.BackgroundImage = Global.My.Resources.Resources.hssd_alarm
-                hssd_alrm(5) = True
+                hssd_alarm(5) = True
                 alarmtang5 = True
 
 
@@ -384,47 +384,47 @@ Partial Public Class Main
             ' slot numbers are offset from the HSSD names here, unlike HSSD2 to HSSD5.
             Case "M140"
                 HSSD1_1.BackgroundImage = Global.My.Resources.Resources.hssd_alarm
-                hssd_alrm(0) = True
+                hssd_alarm(0) = True
                 ' Both HSSD1_1 and HSSD1_2 raise zone 1, so alarmtang1 alone cannot show which of
                 ' the two units alarmed.
                 alarmtang1 = True
             Case "M141"
                 HSSD1_1.BackgroundImage = Global.My.Resources.Resources.hssd_alarm
-                hssd_alrm(0) = True
+                hssd_alarm(0) = True
                 alarmtang1 = True
             Case "M142"
                 HSSD1_1.BackgroundImage = Global.My.Resources.Resources.hssd_alarm
-                hssd_alrm(0) = True
+                hssd_alarm(0) = True
                 alarmtang1 = True
             Case "M143"
                 HSSD1_1.BackgroundImage = Global.My.Resources.Resources.hssd_alarm
-                hssd_alrm(0) = True
+                hssd_alarm(0) = True
                 alarmtang1 = True
             Case "M144"
                 HSSD1_1.BackgroundImage = Global.My.Resources.Resources.hssd_alarm
-                hssd_alrm(0) = True
+                hssd_alarm(0) = True
                 alarmtang1 = True
 
             Case "M145"
                 ' Uses slot 1 and zone 1, the same zone flag as M140–M144.
                 HSSD1_2.BackgroundImage = Global.My.Resources.Resources.hssd_alarm
-                hssd_alrm(1) = True
+                hssd_alarm(1) = True
                 alarmtang1 = True
             Case "M146"
                 HSSD1_2.BackgroundImage = Global.My.Resources.Resources.hssd_alarm
-                hssd_alrm(1) = True
+                hssd_alarm(1) = True
                 alarmtang1 = True
             Case "M147"
                 HSSD1_2.BackgroundImage = Global.My.Resources.Resources.hssd_alarm
-                hssd_alrm(1) = True
+                hssd_alarm(1) = True
                 alarmtang1 = True
             Case "M148"
                 HSSD1_2.BackgroundImage = Global.My.Resources.Resources.hssd_alarm
-                hssd_alrm(1) = True
+                hssd_alarm(1) = True
                 alarmtang1 = True
             Case "M149"
                 HSSD1_2.BackgroundImage = Global.My.Resources.Resources.hssd_alarm
-                hssd_alrm(1) = True
+                hssd_alarm(1) = True
                 alarmtang1 = True
         End Select
         ' The loops assign detector numbers to zones: 0–10 to zone 1, 11–29 to zone 2, 30–48 to

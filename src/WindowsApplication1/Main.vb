@@ -44,7 +44,7 @@ Partial Public Class Main
     ''' set sees False.
     ''' </summary>
     Public mute As Boolean
-    Public firt_alarm As Boolean
+    Public first_alarm As Boolean
 
 #End Region
 

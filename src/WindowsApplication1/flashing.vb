@@ -281,33 +281,33 @@ Module flashing
         If Main.alarm(86) Then
             Main.D086.Visible = Not Main.D086.Visible
         End If
-        ' hssd_alrm is zero-based, unlike alarm: indices 0 through 5 drive six markers. The first
+        ' hssd_alarm is zero-based, unlike alarm: indices 0 through 5 drive six markers. The first
         ' two indices both belong to the HSSD1 pair.
-        If Main.hssd_alrm(0) Then
+        If Main.hssd_alarm(0) Then
             Main.HSSD1_1.Visible = Not Main.HSSD1_1.Visible
         End If
-        If Main.hssd_alrm(1) Then
+        If Main.hssd_alarm(1) Then
             Main.HSSD1_2.Visible = Not Main.HSSD1_2.Visible
         End If
-        If Main.hssd_alrm(2) Then
-            ' From index 2 on, index n drives marker HSSDn. For example, hssd_alrm(4) drives
+        If Main.hssd_alarm(2) Then
+            ' From index 2 on, index n drives marker HSSDn. For example, hssd_alarm(4) drives
             ' HSSD4.
             Main.HSSD2.Visible = Not Main.HSSD2.Visible
         End If
-        If Main.hssd_alrm(3) Then
+        If Main.hssd_alarm(3) Then
             Main.HSSD3.Visible = Not Main.HSSD3.Visible
         End If
-        If Main.hssd_alrm(4) Then
+        If Main.hssd_alarm(4) Then
             Main.HSSD4.Visible = Not Main.HSSD4.Visible
         End If
-        If Main.hssd_alrm(5) Then
+        If Main.hssd_alarm(5) Then
             Main.HSSD5.Visible = Not Main.HSSD5.Visible
         End If
-        ' alarm_tang(0) is the only entry read here, and it blinks the status indicator Stutus.
+        ' alarm_tang(0) is the only entry read here, and it blinks the status indicator Status.
         ' This check is independent of the detector flags, so the indicator blinks only while
         ' alarm_tang(0) is set, whatever state the markers are in.
         If Main.alarm_tang(0) Then
-            Main.Stutus.Visible = Not Main.Stutus.Visible
+            Main.Status.Visible = Not Main.Status.Visible
         End If
 
     End Sub

@@ -64,7 +64,7 @@ Public Class PanelTests
             Dim sent = panel.StandardOutput.ReadLine().Substring("sent: ".Length)
             Assert.That(WaitFor(Function() m.alarm(45), 10000), [Is].True, "D045 received")
             OnUi(Sub()
-                     Assert.That(IsRed(m.D045) AndAlso IsRed(m.Stutus) AndAlso m.systemalarm, [Is].True, "marker and status red")
+                     Assert.That(IsRed(m.D045) AndAlso IsRed(m.Status) AndAlso m.systemalarm, [Is].True, "marker and status red")
                      Assert.That(Floors(m), [Is].EqualTo({False, False, True, False, False}))
                  End Sub)
             Assert.That(WaitFor(Function() m.Tab1.SelectedIndex = 2 AndAlso m.Tab1_Pasge3.ImageKey = "red_button1.png"), [Is].True, "floor 3 tab red and selected")
@@ -80,7 +80,7 @@ Public Class PanelTests
             Assert.That(WaitFor(Function() m.TextBox1.Text = logBefore & sent & normal), [Is].True, "F6: SYSTEM NORMAL in the log")
             OnUi(Sub()
                      m.Tab1.SelectedIndex = 2
-                     Assert.That(Not IsRed(m.D045) AndAlso m.D045.Visible AndAlso Not IsRed(m.Stutus) AndAlso Not m.systemalarm, [Is].True, "all normal")
+                     Assert.That(Not IsRed(m.D045) AndAlso m.D045.Visible AndAlso Not IsRed(m.Status) AndAlso Not m.systemalarm, [Is].True, "all normal")
                      Assert.That(Floors(m), [Is].All.False)
                      Assert.That(m.Tab1_Pasge3.ImageKey, [Is].EqualTo("Green_trentran.png"))
                  End Sub)
@@ -115,7 +115,7 @@ Public Class PanelTests
                  Click(m.Button1)
                  Assert.That(Not IsRed(m.D013) AndAlso m.D013.Visible AndAlso Not m.alarm(13) AndAlso Not m.alarm_tang(0), [Is].True, "D013 normal")
                  Assert.That(Floors(m), [Is].All.False)
-                 Assert.That(m.Stutus.Text = "NORMAL" AndAlso Not IsRed(m.Stutus) AndAlso m.Stutus.Visible, [Is].True, "status normal")
+                 Assert.That(m.Status.Text = "NORMAL" AndAlso Not IsRed(m.Status) AndAlso m.Status.Visible, [Is].True, "status normal")
              End Sub)
     End Sub
 
@@ -145,7 +145,7 @@ Public Class PanelTests
                  Dim red = RedMarkers(m)
                  Assert.That(red.Select(Function(c) c.Name), [Is].EqualTo({marker}))
                  Assert.That(Floors(m).Select(Function(f, i) f = (i + 1 = floor)), [Is].All.True)
-                 Assert.That(m.Stutus.Text = "FIRE" AndAlso IsRed(m.Stutus), [Is].True, "status FIRE")
+                 Assert.That(m.Status.Text = "FIRE" AndAlso IsRed(m.Status), [Is].True, "status FIRE")
                  Click(m.Button1)
              End Sub)
     End Sub

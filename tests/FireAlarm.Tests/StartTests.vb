@@ -16,7 +16,7 @@ Public Class StartTests
         Assert.That(DefaultInstance(), [Is].SameAs(m))
         Assert.That(OnUi(Function() m.Text), [Is].EqualTo("Fire Alarm Monitor"))
         Assert.That(WaitFor(Function() m.WindowState = FormWindowState.Maximized), [Is].True, "maximized")
-        Assert.That(OnUi(Function() m.Stutus.Text), [Is].EqualTo("NORMAL"))
+        Assert.That(OnUi(Function() m.Status.Text), [Is].EqualTo("NORMAL"))
         Assert.That(OnUi(Function() m.TextBox1.Text), Does.StartWith(Setup.SavedLog))
         Assert.That(Messages, Has.Some.Matches(Of String)(Function(s) s.Trim() = "Đã lưu" OrElse s.StartsWith("Vào phần cài đặt để kiểm tra lại cổng Serial:")))
         OnUi(Sub()
