@@ -150,14 +150,14 @@ Partial Public Class Main
         ' ReadExisting empties the input buffer, so the next event starts from new data; bytes
         ' that arrive after it wait for that event.
         Dim str = SerialPort1.ReadExisting()
-        Dim palm As String
+        Dim prefix As String
         Dim pccc As String
         ' This event runs on a thread of the port, while the log text and the controls belong to
         ' the form's thread: the rest runs there (Invoke), between two timer ticks.
         Me.Invoke(New MethodInvoker(Sub()
             DataInCom = DataInCom + str
             logtext = logtext + DataInCom
-            palm = Strings.Left(str, 5)
+            prefix = Strings.Left(str, 5)
             ' The last four characters of the raw read, including any line ending, are what
             ' system_alarm_1 receives.
             pccc = Strings.Right(str, 4)
@@ -165,7 +165,7 @@ Partial Public Class Main
             ' Mid is 1-based, so this takes characters 42 to 54, exactly the 13 letters of "SYSTEM
             ' NORMAL". A read shorter than 42 characters gives an empty string and never matches.
             S_normal = Mid(str, 42, 13)
-            If palm = "ALARM" Then
+            If prefix = ALARM_NOW Then
                 system_alarm_1(pccc)
                 Status.BackgroundImage = My.Resources.Red_duoisan
                 systemalarm = True

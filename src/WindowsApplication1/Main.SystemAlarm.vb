@@ -9,12 +9,10 @@ Partial Public Class Main
     ''' </summary>
     Private Sub system_alarm_1(ByVal daubao As String)
         Dim i, h1, h2, h3, h4, h5 As Integer
-        Dim dem As String
-        dem = daubao
         ' Right takes the last three characters, and they are implicitly converted to Integer. For
         ' example, "D045" gives "045", which becomes 45. A suffix that is not numeric throws
         ' InvalidCastException here, before any display change.
-        i = Microsoft.VisualBasic.Right(dem, 3)
+        i = Microsoft.VisualBasic.Right(daubao, 3)
         If i > 0 Or i < 200 Then
             ' This runs before the Select, so alarm_tang(0) and the Status image change for D and
             ' M codes alike.
