@@ -2,8 +2,8 @@ Imports System.Diagnostics
 Imports WindowsApplication1
 
 ''' <summary>
-''' Jobs F3 (port settings), F4 (alarm), F5 (system normal), F6 (log), F8 (RESET, sound, D013) and
-''' F9 (test alarm) on the running monitor, with the panel stand-in (stubs/panel.py) on a pty.
+''' Port settings, alarm, system normal, log, RESET, sound, D013 and the test alarm on the running
+''' monitor, with the panel stand-in (stubs/panel.py) on a pty.
 ''' </summary>
 <TestFixture>
 Public Class PanelTests
@@ -44,7 +44,7 @@ Public Class PanelTests
     End Function
 
     <Test>
-    Public Sub F4_F5_F6_PanelMessagesThroughThePort()
+    Public Sub PanelMessagesThroughThePort()
         Dim m = MonitorApp.Main()
         ' Controls touched from the port's thread throw, as .NET's debugging check does.
         Control.CheckForIllegalCrossThreadCalls = True
@@ -56,7 +56,7 @@ Public Class PanelTests
             Dim port = panel.StandardOutput.ReadLine().Split(" "c).Last()
             Assert.That(Save(m, port).Trim(), [Is].EqualTo("Đã lưu"))
             Assert.That(Save(m, port).Trim(), [Is].EqualTo("Đã lưu"), "Save closes the open port and opens it again")
-            Assert.That(OnUi(Function() m.SerialPort1.IsOpen AndAlso m.SerialPort1.PortName = port AndAlso My.Settings.comport = port), [Is].True, "F3: port stored and open")
+            Assert.That(OnUi(Function() m.SerialPort1.IsOpen AndAlso m.SerialPort1.PortName = port AndAlso My.Settings.comport = port), [Is].True, "port stored and open")
             OnUi(Sub() m.Tab1.SelectedIndex = 0)
             Dim logBefore = OnUi(Function() m.TextBox1.Text)
 
@@ -69,7 +69,7 @@ Public Class PanelTests
                  End Sub)
             Assert.That(WaitFor(Function() m.Tab1.SelectedIndex = 2 AndAlso m.Tab1_Pasge3.ImageKey = "red_button1.png"), [Is].True, "floor 3 tab red and selected")
             Assert.That(WaitFor(Function() Not m.D045.Visible, 3000) AndAlso WaitFor(Function() m.D045.Visible, 3000), [Is].True, "D045 blinks")
-            Assert.That(OnUi(Function() m.TextBox1.Text), [Is].EqualTo(logBefore & sent), "F6: the message once in the log")
+            Assert.That(OnUi(Function() m.TextBox1.Text), [Is].EqualTo(logBefore & sent), "the message once in the log")
             OnUi(Sub() m.Tab1.SelectedIndex = 0)
             Threading.Thread.Sleep(2200)
             Assert.That(OnUi(Function() m.Tab1.SelectedIndex), [Is].EqualTo(0), "the tab is selected once")
@@ -77,7 +77,7 @@ Public Class PanelTests
             panel.StandardInput.WriteLine("normal") : panel.StandardInput.Flush()
             Dim normal = panel.StandardOutput.ReadLine().Substring("sent: ".Length)
             Assert.That(WaitFor(Function() Not m.alarm(45), 10000), [Is].True, "SYSTEM NORMAL received")
-            Assert.That(WaitFor(Function() m.TextBox1.Text = logBefore & sent & normal), [Is].True, "F6: SYSTEM NORMAL in the log")
+            Assert.That(WaitFor(Function() m.TextBox1.Text = logBefore & sent & normal), [Is].True, "SYSTEM NORMAL in the log")
             OnUi(Sub()
                      m.Tab1.SelectedIndex = 2
                      Assert.That(Not IsRed(m.D045) AndAlso m.D045.Visible AndAlso Not IsRed(m.Status) AndAlso Not m.systemalarm, [Is].True, "all normal")
@@ -93,7 +93,7 @@ Public Class PanelTests
     End Sub
 
     <Test>
-    Public Sub F3_SaveWithAMissingPortShowsTheMessageAndGoesOn()
+    Public Sub SaveWithAMissingPortShowsTheMessageAndGoesOn()
         Dim m = MonitorApp.Main()
         Assert.That(Save(m, "/dev/no-such-port"), Does.StartWith("Vào phần cài đặt để kiểm tra lại cổng Serial:"))
         Assert.That(OnUi(Function() Not m.SerialPort1.IsOpen AndAlso My.Settings.comport = "/dev/no-such-port" AndAlso m.Timer1.Enabled), [Is].True)
@@ -101,7 +101,7 @@ Public Class PanelTests
     End Sub
 
     <Test>
-    Public Sub F8_D013RaisesItsAlarmAndResetReturnsToNormal()
+    Public Sub D013RaisesItsAlarmAndResetReturnsToNormal()
         Dim m = MonitorApp.Main()
         OnUi(Sub()
                  m.Button4.PerformClick()
@@ -120,7 +120,7 @@ Public Class PanelTests
     End Sub
 
     <Test>
-    Public Sub F8_SoundButtonTogglesMute()
+    Public Sub SoundButtonTogglesMute()
         Dim m = MonitorApp.Main()
         OnUi(Sub()
                  Dim unmuted = m.Cbutton2.BackgroundImage
@@ -136,7 +136,7 @@ Public Class PanelTests
      TestCase("D048", "D048", 3), TestCase("D049", "D049", 4), TestCase("D067", "D067", 4), TestCase("D068", "D068", 5),
      TestCase("D086", "D086", 5), TestCase("M120", "HSSD2", 2), TestCase("M139", "HSSD5", 5), TestCase("M140", "HSSD1_1", 1),
      TestCase("M144", "HSSD1_1", 1), TestCase("M145", "HSSD1_2", 1), TestCase("M149", "HSSD1_2", 1)>
-    Public Sub F9_TestButtonAlarmsTheCodesMarkerAndFloor(code As String, marker As String, floor As Integer)
+    Public Sub TestButtonAlarmsTheCodesMarkerAndFloor(code As String, marker As String, floor As Integer)
         Dim m = MonitorApp.Main()
         OnUi(Sub()
                  Click(m.Button1)
@@ -151,7 +151,7 @@ Public Class PanelTests
     End Sub
 
     <Test>
-    Public Sub F4_DetectorOneStaysRedWhenAnotherCodeFollows()
+    Public Sub DetectorOneStaysRedWhenAnotherCodeFollows()
         Dim m = MonitorApp.Main()
         OnUi(Sub()
                  Click(m.Button1)

@@ -1,6 +1,6 @@
 Imports WindowsApplication1
 
-''' <summary>Jobs F1 (start), F2 (views) and F7 (resize) on the running monitor.</summary>
+''' <summary>Start, views and resize on the running monitor.</summary>
 <TestFixture>
 Public Class StartTests
     ''' <summary>The floor of each marker on the five floor tabs.</summary>
@@ -11,7 +11,7 @@ Public Class StartTests
     End Function
 
     <Test>
-    Public Sub F1_StartShowsTheNormalStateAndTheSavedLog()
+    Public Sub StartShowsTheNormalStateAndTheSavedLog()
         Dim m = MonitorApp.Main()
         Assert.That(DefaultInstance(), [Is].SameAs(m))
         Assert.That(OnUi(Function() m.Text), [Is].EqualTo("Fire Alarm Monitor"))
@@ -36,7 +36,7 @@ Public Class StartTests
     End Sub
 
     <Test>
-    Public Sub F2_ButtonsShowTheirViews()
+    Public Sub ButtonsShowTheirViews()
         Dim m = MonitorApp.Main()
         OnUi(Sub()
                  m.Button6.PerformClick()
@@ -50,7 +50,7 @@ Public Class StartTests
     End Sub
 
     <Test>
-    Public Sub F7_ResizingScalesTheControls()
+    Public Sub ResizingScalesTheControls()
         Dim m = MonitorApp.Main()
         Dim sizeTo = Function(w As Integer, h As Integer) As Tuple(Of Rectangle, Single)
                          OnUi(Sub() m.WindowState = FormWindowState.Normal)
