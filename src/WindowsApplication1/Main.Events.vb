@@ -38,7 +38,7 @@ Partial Public Class Main
         PictureBox4.SendToBack()
         PictureBox5.SendToBack()
         PictureBox6.SendToBack()
-        Cbutton2.BackgroundImage = My.Resources.soud_unmute
+        Cbutton2.BackgroundImage = My.Resources.sound_unmute
 
     End Sub
 #End Region
@@ -303,14 +303,14 @@ Partial Public Class Main
 
     ''' <summary>
     ''' Turns the siren off or on again: Timer1_Tick stops the sound while mute is set. The button
-    ''' shows its designer image while muted and soud_unmute otherwise.
+    ''' shows its designer image while muted and sound_unmute otherwise.
     ''' </summary>
     Private Sub Cbutton2_Click(sender As Object, e As EventArgs) Handles Cbutton2.Click
         mute = Not mute
         If mute = True Then
             Cbutton2.BackgroundImage = CType(New System.ComponentModel.ComponentResourceManager(GetType(Main)).GetObject("Cbutton2.BackgroundImage"), System.Drawing.Image)
         Else
-            Cbutton2.BackgroundImage = My.Resources.soud_unmute
+            Cbutton2.BackgroundImage = My.Resources.sound_unmute
         End If
     End Sub
 

@@ -89,9 +89,9 @@ Namespace My.Resources
             End Get
         End Property
 
-        Friend ReadOnly Property soud_unmute() As System.Drawing.Bitmap
+        Friend ReadOnly Property sound_unmute() As System.Drawing.Bitmap
             Get
-                Dim obj As Object = ResourceManager.GetObject("soud_unmute", resourceCulture)
+                Dim obj As Object = ResourceManager.GetObject("sound_unmute", resourceCulture)
                 Return CType(obj, System.Drawing.Bitmap)
             End Get
         End Property
