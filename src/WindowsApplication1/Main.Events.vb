@@ -5,7 +5,7 @@ Partial Public Class Main
 
 #Region "su kien load form"
 
-    Private Sub Form1_Resize(sender As Object, e As EventArgs) Handles Me.Resize
+    Private Sub Main_Resize(sender As Object, e As EventArgs) Handles Me.Resize
         rs.ResizeAllControls(Me)
     End Sub
 
@@ -13,7 +13,7 @@ Partial Public Class Main
     ''' The normal state is drawn before Timer1 starts, so the first tick already sees cleared floor
     ''' flags.
     ''' </summary>
-    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub Main_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         systemalarm = False
         alarmtang1 = False
         alarmtang1 = False
