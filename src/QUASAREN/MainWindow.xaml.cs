@@ -155,9 +155,9 @@ namespace QUASAREN
                 startMove = e.GetPosition(map);
 
                 Point p = map.PointToScreen(new Point(scrollViewer.HorizontalOffset, scrollViewer.VerticalOffset));
-                RECT scrolBounds = new RECT((int)p.X, (int)p.Y, (int)(p.X + scrollViewer.ViewportWidth), (int)(p.Y + scrollViewer.ViewportHeight));
+                RECT scrollBounds = new RECT((int)p.X, (int)p.Y, (int)(p.X + scrollViewer.ViewportWidth), (int)(p.Y + scrollViewer.ViewportHeight));
 
-                ClipCursor(ref scrolBounds);
+                ClipCursor(ref scrollBounds);
             }
         }
 
@@ -181,9 +181,9 @@ namespace QUASAREN
 
         private static void UnClipCursor()
         {
-            RECT scrolBounds = new RECT(Int32.MinValue, Int32.MinValue, Int32.MaxValue, Int32.MaxValue);
+            RECT scrollBounds = new RECT(Int32.MinValue, Int32.MinValue, Int32.MaxValue, Int32.MaxValue);
 
-            ClipCursor(ref scrolBounds);
+            ClipCursor(ref scrollBounds);
         }
 
         private void scrollViewer_ScrollChanged(object sender, ScrollChangedEventArgs e)

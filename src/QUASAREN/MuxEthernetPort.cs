@@ -283,7 +283,7 @@ namespace QUASAREN
             };
 
             // Безопасность
-            var pSecuritty = new Parameter("pSecurity", typeof(int), new uint[]
+            var pSecurity = new Parameter("pSecurity", typeof(int), new uint[]
             {
                 1, 3, 6, 1, 4, 1, 18, 2, 2, 1, 15, 0,
                 number + 1
@@ -295,7 +295,7 @@ namespace QUASAREN
             });
             SecurityParameters = new List<Parameter>
             {
-                pSecuritty,
+                pSecurity,
                 pMacLimit
             };
         }

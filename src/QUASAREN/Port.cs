@@ -88,7 +88,7 @@ namespace QUASAREN
         }
         #endregion
 
-        #region Internal varaibles
+        #region Internal variables
 
         /// <summary>
         /// Set by subclasses; SwitchToMode uses it without a null check, and EthernetPort as shown

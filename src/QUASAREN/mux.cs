@@ -614,7 +614,7 @@ namespace QUASAREN
             SnmpController.SNMPReadWrite(IP, new List<Parameter> { pSnmpTimeNow }, Rights.Write);
         }
 
-        #region Serializtion
+        #region Serialization
 
         /// <summary>
         /// This constructor is the deserialisation path and does not call Initialize, so the ports

@@ -44,7 +44,7 @@ namespace QUASAREN.Dialogs
 
 		#region event(s)
 
-		public event IntValueEventHadler ValueChanged;
+		public event IntValueEventHandler ValueChanged;
 		protected void OnValueChanged( ValueEventArgs<int> e ) { if( ValueChanged != null ) ValueChanged( this, e ); }
 
 		private void ChangeValue( int oldValue, int newValue )

@@ -2,7 +2,7 @@ using System;
 
 namespace QUASAREN.Dialogs
 {
-    public delegate void IntValueEventHadler(object sender, ValueEventArgs<int> e);
+    public delegate void IntValueEventHandler(object sender, ValueEventArgs<int> e);
 
     /// <summary>
     /// Carries the value before and after a change to event handlers.

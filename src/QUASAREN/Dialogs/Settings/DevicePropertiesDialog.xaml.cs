@@ -172,7 +172,7 @@ namespace QUASAREN.Dialogs.Settings
             panelSettings.Content = device;
         }
 
-        private void bntOk_Click(object sender, RoutedEventArgs e)
+        private void btnOk_Click(object sender, RoutedEventArgs e)
         {
             // Only the parameters reported as changed are sent, in one read-write SNMP request to
             // the device's address.
