@@ -68,7 +68,7 @@ namespace QUASAREN.Dialogs
         /// Selects all text when the box gains keyboard focus, so typing replaces the password
         /// already typed instead of appending to it.
         /// </summary>
-        public void TextBox_SelectionChanged(object sender, RoutedEventArgs e)
+        public void TextBox_PreviewGotKeyboardFocus(object sender, RoutedEventArgs e)
         {
             var textBox = sender as TextBox;
             if (textBox == null) return;

@@ -75,7 +75,7 @@ namespace QUASAREN.Dialogs
                 textBoxPassword.Text = User.Password;
         }
 
-        public void TextBox_SelectionChanged(object sender, RoutedEventArgs e)
+        public void TextBox_PreviewGotKeyboardFocus(object sender, RoutedEventArgs e)
         {
             TextBox tBox = sender as TextBox;
             if (tBox != null)

@@ -167,9 +167,9 @@ namespace QUASAREN.Dialogs.Settings
         {
             // Every node that can be selected must carry a SettingsControl in Tag; that control
             // becomes both the panel header and its content.
-            var device = (SettingsControl) ((TreeViewItem) treeProperties.SelectedItem).Tag;
-            headerSettings.Text = device.Header;
-            panelSettings.Content = device;
+            var page = (SettingsControl) ((TreeViewItem) treeProperties.SelectedItem).Tag;
+            headerSettings.Text = page.Header;
+            panelSettings.Content = page;
         }
 
         private void btnOk_Click(object sender, RoutedEventArgs e)
