@@ -542,16 +542,16 @@ namespace QUASAREN
         {
             foreach (Link link in links)
             {
-                VPort mainPort, tops;
+                VPort mainPort, otherPort;
                 if (link.VPort1.Port.Device == visualDevice.device)
                 {
                     mainPort = link.VPort1;
-                    tops = link.VPort2;
+                    otherPort = link.VPort2;
                 }
                 else if (link.VPort2.Port.Device == visualDevice.device)
                 {
                     mainPort = link.VPort2;
-                    tops = link.VPort1;
+                    otherPort = link.VPort1;
                 }
                 else
                     continue;
@@ -564,7 +564,7 @@ namespace QUASAREN
                 else
                 {
                     link.ChangePort(mainPort, visualDevice.Region.CentralPort);
-                    if (tops.Port.Device.RegionName == visualDevice.Region.TextName)
+                    if (otherPort.Port.Device.RegionName == visualDevice.Region.TextName)
                         link.Visibility = visibility;
                 }
             }

@@ -63,26 +63,26 @@ namespace QUASAREN {
         /// indistinguishable from spacers.
         /// </summary>
         private static void OnViewChanged(DependencyObject d, DependencyPropertyChangedEventArgs e) {
-            VisualDevice device1 = (VisualDevice)d;
+            VisualDevice visualDevice = (VisualDevice)d;
 
             DeviceView value = (DeviceView)e.NewValue;
             GridLength port_width;
             switch (value) {
                 case DeviceView.Small:
-                    device1.SetBackgroundImage();
-                    device1.setBackgroundImageMenuItem.CommandTarget = device1;
+                    visualDevice.SetBackgroundImage();
+                    visualDevice.setBackgroundImageMenuItem.CommandTarget = visualDevice;
                     // With a background picture the port cells collapse to 1 so the picture fills
                     // the 48x48 grid; without one the small view uses 10.
-                    port_width = device1.BackgroundImage == null ? new GridLength(10) : new GridLength(1);
+                    port_width = visualDevice.BackgroundImage == null ? new GridLength(10) : new GridLength(1);
                     break;
                 case DeviceView.Normal:
-                    device1.DeleteBackgroundImage();
-                    device1.setBackgroundImageMenuItem.CommandTarget = null;
+                    visualDevice.DeleteBackgroundImage();
+                    visualDevice.setBackgroundImageMenuItem.CommandTarget = null;
                     port_width = new GridLength(25);
                     break;
                 case DeviceView.Big:
-                    device1.DeleteBackgroundImage();
-                    device1.setBackgroundImageMenuItem.CommandTarget = null;
+                    visualDevice.DeleteBackgroundImage();
+                    visualDevice.setBackgroundImageMenuItem.CommandTarget = null;
                     port_width = new GridLength(35);
                     break;
                 // Unknown view values leave the grid untouched.
@@ -90,10 +90,10 @@ namespace QUASAREN {
                     return;
             }
 
-            foreach (RowDefinition rd in device1.portsGrid.RowDefinitions) {
+            foreach (RowDefinition rd in visualDevice.portsGrid.RowDefinitions) {
                 rd.Height = port_width;
             }
-            foreach (ColumnDefinition cd in device1.portsGrid.ColumnDefinitions) {
+            foreach (ColumnDefinition cd in visualDevice.portsGrid.ColumnDefinitions) {
                 if (cd.Width.Value != 5)
                     cd.Width = port_width;
             }

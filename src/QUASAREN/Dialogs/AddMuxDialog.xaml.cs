@@ -30,11 +30,11 @@ namespace QUASAREN.Dialogs
             if (!IPAddress.TryParse(txtIP.Text, out remoteIP))
                 return;
             long ethernetMask = 0;
-            int e1nPreset = 0;
+            int e1Num = 0;
 
             if (Configuration.Visibility == Visibility.Collapsed)
             {
-                if (!Mux.GetConfiguration(remoteIP, out ethernetMask, out e1nPreset))
+                if (!Mux.GetConfiguration(remoteIP, out ethernetMask, out e1Num))
                     Configuration.Visibility = Visibility.Visible;
             }
             else
@@ -69,14 +69,14 @@ namespace QUASAREN.Dialogs
                 }
                 // The E1 list is rebuilt on every Ethernet change and always starts with "0", so a
                 // selection always exists.
-                e1nPreset = Convert.ToInt32(((ComboBoxItem)(cbE1.SelectedItem)).Content);
+                e1Num = Convert.ToInt32(((ComboBoxItem)(cbE1.SelectedItem)).Content);
             }
 
             // A zero mask means neither the device nor the panel supplied a layout, so the dialog
             // stays open.
             if (ethernetMask != 0)
             {
-                Mux newMux = new Mux(remoteIP, ethernetMask, e1nPreset);
+                Mux newMux = new Mux(remoteIP, ethernetMask, e1Num);
                 // For a duplicate device the dialog closes with false and NewMux stays null.
                 if (!App.Config.Devices.Contains(newMux))
                 {

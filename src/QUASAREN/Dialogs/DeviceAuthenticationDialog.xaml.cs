@@ -86,8 +86,8 @@ namespace QUASAREN.Dialogs
 
         private void ButtonOk_Click(object sender, RoutedEventArgs e)
         {
-            var temp = new User(textBoxLogin.Text, textBoxPassword.Text, null);
-            if (!CheckRights(IP, temp))
+            var enteredUser = new User(textBoxLogin.Text, textBoxPassword.Text, null);
+            if (!CheckRights(IP, enteredUser))
             {
                 labelError.Content = "Пароль или логин не верны!";
             }

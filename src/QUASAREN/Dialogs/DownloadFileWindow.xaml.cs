@@ -33,13 +33,13 @@ namespace QUASAREN.Dialogs
 
         private void DownloadFileCompleted(object sender, System.ComponentModel.AsyncCompletedEventArgs e)
         {
-            var p = client.ResponseHeaders != null ? client.ResponseHeaders.GetValues("Content-Disposition") : null;
-            if (p != null && !string.IsNullOrEmpty(p[0]))
+            var contentDisposition = client.ResponseHeaders != null ? client.ResponseHeaders.GetValues("Content-Disposition") : null;
+            if (contentDisposition != null && !string.IsNullOrEmpty(contentDisposition[0]))
             {
                 var regex = new Regex("LPOS.*zip",RegexOptions.IgnoreCase);
                 // Match takes the span from the first "LPOS" to the last "zip",
                 // case-insensitively; with no match the name is empty.
-                var fileName = regex.Match(p[0]).Value;
+                var fileName = regex.Match(contentDisposition[0]).Value;
                 if (fileName.Length > 0 && fileName.IndexOfAny(Path.GetInvalidFileNameChars()) < 0)
                 {
                     // A file of the same name from an earlier download is replaced (File.Move

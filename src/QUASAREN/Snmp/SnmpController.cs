@@ -205,7 +205,7 @@ namespace QUASAREN.Snmp
 
             int begin = 0; 
             Universal[] result = new Universal[len]; 
-            Universal[] var;
+            Universal[] response;
             do
             {
                 Universal[] u1 = new Universal[len - begin]; 
@@ -217,17 +217,17 @@ namespace QUASAREN.Snmp
                 do
                 {
                     // Each exchange is tried at most twice.
-                    var = session.SetGetPDU(u1, rights); 
+                    response = session.SetGetPDU(u1, rights); 
                     i++;  
                 }
-                while (var == null & i < 2);
-                if (var == null)  
+                while (response == null & i < 2);
+                if (response == null)  
                 {
                     return null;  
                 }
-                // var[1] is the error status and var[2] the 1-based error index within u1 (0 means
-                // none).
-                int errorIndex = Convert.ToInt32(var[2].Value); 
+                // response[1] is the error status and response[2] the 1-based error index within u1
+                // (0 means none).
+                int errorIndex = Convert.ToInt32(response[2].Value); 
                 // The last good position in u is errorIndex-1+begin, capped at len. Example: len
                 // 5, begin 0, error index 3 gives end 2, so items 0 and 1 are kept.
                 int end = (Convert.ToBoolean(errorIndex) ? errorIndex - 1 + begin <= len ? errorIndex - 1 + begin : len : len);
@@ -239,12 +239,12 @@ namespace QUASAREN.Snmp
                         uint[] id1 = null;
                         uint[] id2 = null;
                         // A response varbind is taken only when its OID matches the request.
-                        if (((Universal[])var[3].Value).Length > iter && u1.Length > iter)
+                        if (((Universal[])response[3].Value).Length > iter && u1.Length > iter)
                         {
-                            id1 = (uint[])(((Universal[])((Universal[])var[3].Value)[iter].Value))[0].Value;
+                            id1 = (uint[])(((Universal[])((Universal[])response[3].Value)[iter].Value))[0].Value;
                             id2 = (uint[])(((Universal[])u1[iter].Value))[0].Value;
                         }
-                        result[begin] = Equals(id1, id2) ? ((Universal[])var[3].Value)[iter] : null;
+                        result[begin] = Equals(id1, id2) ? ((Universal[])response[3].Value)[iter] : null;
                     }
                     catch (NullReferenceException)
                     {
@@ -255,7 +255,7 @@ namespace QUASAREN.Snmp
                 }
                 // The failing varbind becomes null and the request is resent from the one after
                 // it. In the example, the resend covers u[3..4].
-                if (Convert.ToInt32(var[1].Value) != 0) 
+                if (Convert.ToInt32(response[1].Value) != 0) 
                 {
                     if (end < len) 
                     {
@@ -264,7 +264,7 @@ namespace QUASAREN.Snmp
                     begin++; 
                 }
             }
-            while ((len > begin) && Convert.ToInt32(var[1].Value) != 0);
+            while ((len > begin) && Convert.ToInt32(response[1].Value) != 0);
             return result;
         }
 

@@ -39,32 +39,32 @@ namespace QUASAREN.Dialogs.Settings
                                };
             treeProperties.Items.Add(etherset);
             etherset.Items.Add("*");
-            var mev1 = source as MuxEthernetPort;
+            var sourceEthernetPort = source as MuxEthernetPort;
             // Expanding the branch runs treeProperties_Expanded, which builds the port nodes and
             // selects the one the dialog was opened from.
-            if (mev1 != null && mode == PropertiesMode.Settings)
+            if (sourceEthernetPort != null && mode == PropertiesMode.Settings)
                 etherset.IsExpanded = true;
 
             var e1set = new TreeViewItem {Header = "Настройки E1-портов", Tag = new E1Stats(mux)};
             treeProperties.Items.Add(e1set);
             e1set.Items.Add("*");
-            var e1v1 = source as E1Port;
-            if (e1v1 != null && mode == PropertiesMode.Settings)
+            var sourceE1Port = source as E1Port;
+            if (sourceE1Port != null && mode == PropertiesMode.Settings)
                 e1set.IsExpanded = true;
 
             var meStat = new TreeViewItem {Header = "Статистика Ethernet-портов", Tag = new EthernetStats(mux)};
             treeProperties.Items.Add(meStat);
             meStat.Items.Add("*");
-            mev1 = source as MuxEthernetPort;
+            sourceEthernetPort = source as MuxEthernetPort;
             // Same port source as the settings branch; here only Statistics mode expands it.
-            if (mev1 != null && mode == PropertiesMode.Statistics)
+            if (sourceEthernetPort != null && mode == PropertiesMode.Statistics)
                 meStat.IsExpanded = true;
 
             var e1Stat = new TreeViewItem {Header = "Статистика E1-портов", Tag = new E1Stats(mux)};
             treeProperties.Items.Add(e1Stat);
             e1Stat.Items.Add("*");
-            e1v1 = source as E1Port;
-            if (e1v1 != null && mode == PropertiesMode.Statistics)
+            sourceE1Port = source as E1Port;
+            if (sourceE1Port != null && mode == PropertiesMode.Statistics)
                 e1Stat.IsExpanded = true;
         }
 
@@ -89,7 +89,7 @@ namespace QUASAREN.Dialogs.Settings
                 switch (nodeHeader)
                 {
                     case "Настройки Ethernet-портов":
-                        var mev1 = source as MuxEthernetPort;
+                        var settingsEthernetPort = source as MuxEthernetPort;
                         foreach (EthernetPort port in mux.EthernetPorts)
                         {
                             var p = new TreeViewItem
@@ -101,7 +101,7 @@ namespace QUASAREN.Dialogs.Settings
                             // The port the dialog was opened from is matched by Number, and only
                             // in Settings mode, so the same port opened for statistics is selected
                             // under the statistics branch instead.
-                            if (mev1 != null && (mev1.Number == port.Number && mode == PropertiesMode.Settings))
+                            if (settingsEthernetPort != null && (settingsEthernetPort.Number == port.Number && mode == PropertiesMode.Settings))
                                 p.IsSelected = true;
                         }
                         break;
@@ -109,18 +109,18 @@ namespace QUASAREN.Dialogs.Settings
                         
                         foreach (E1Port port in mux.E1Ports)
                         {
-                            var e1v1 = source as E1Port;
+                            var settingsE1Port = source as E1Port;
                             var p = new TreeViewItem {
                                 Header = string.Format("Порт {0}", port.Number),
                                 Tag = new E1Settings(port)
                             };
                             node.Items.Add(p);
-                            if (e1v1 != null && (e1v1.Number == port.Number && mode == PropertiesMode.Settings))
+                            if (settingsE1Port != null && (settingsE1Port.Number == port.Number && mode == PropertiesMode.Settings))
                                 p.IsSelected = true;
                         }
                         break;
                     case "Статистика Ethernet-портов":
-                        var metest = source as MuxEthernetPort;
+                        var statisticsEthernetPort = source as MuxEthernetPort;
                         foreach (EthernetPort port in mux.EthernetPorts)
                         {
                             var p = new TreeViewItem
@@ -129,12 +129,12 @@ namespace QUASAREN.Dialogs.Settings
                                             Tag = new EthernetCounters((MuxEthernetPort)port)
                                         };
                             node.Items.Add(p);
-                            if (metest != null && (metest.Number == port.Number && mode == PropertiesMode.Statistics))
+                            if (statisticsEthernetPort != null && (statisticsEthernetPort.Number == port.Number && mode == PropertiesMode.Statistics))
                                 p.IsSelected = true;
                         }
                         break;
                     case "Статистика E1-портов":
-                        var e1test = source as E1Port;
+                        var statisticsE1Port = source as E1Port;
 
                         foreach (E1Port port in mux.E1Ports)
                         {
@@ -145,7 +145,7 @@ namespace QUASAREN.Dialogs.Settings
                                             Tag = new E1Counters(port)
                                         };
                             node.Items.Add(p);
-                            if (e1test != null && (e1test.Number == port.Number && mode == PropertiesMode.Statistics))
+                            if (statisticsE1Port != null && (statisticsE1Port.Number == port.Number && mode == PropertiesMode.Statistics))
                                 p.IsSelected = true;
                         }
                         break;

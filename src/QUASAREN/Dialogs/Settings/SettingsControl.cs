@@ -75,8 +75,8 @@ namespace QUASAREN.Dialogs.Settings
 
             foreach (var parameter in parameters)
             {
-                object obj = FindName(parameter.Name);
-                if (obj != null)
+                object element = FindName(parameter.Name);
+                if (element != null)
                 {
                     // TwoWay makes user edits flow back into the parameter's NewValue.
                     Binding binding = new Binding { Source = parameter, Path = new PropertyPath("NewValue"), Mode = BindingMode.TwoWay };
@@ -84,7 +84,7 @@ namespace QUASAREN.Dialogs.Settings
                         binding.Converter = parameter.Converter;
                     Binding actualToBg = new Binding { Source = parameter, Path = new PropertyPath("IsActual"), Converter = Convertors.ActualToBackgroundConverter };
                     Binding visibility = new Binding { Source = parameter, Path = new PropertyPath("IsVisible"), Converter = Convertors.VisibilityConverter };
-                    TextBlock textBlock = obj as TextBlock;
+                    TextBlock textBlock = element as TextBlock;
                     if (textBlock != null)
                     {
                         textBlock.SetBinding(TextBlock.TextProperty, binding);
@@ -94,7 +94,7 @@ namespace QUASAREN.Dialogs.Settings
                     }
                     else
                     {
-                        CheckBox checkBox = obj as CheckBox;
+                        CheckBox checkBox = element as CheckBox;
                         if (checkBox != null)
                         {
                             checkBox.SetBinding(ToggleButton.IsCheckedProperty, binding);
@@ -103,7 +103,7 @@ namespace QUASAREN.Dialogs.Settings
                         }
                         else
                         {
-                            ComboBox comboBox = obj as ComboBox;
+                            ComboBox comboBox = element as ComboBox;
                             if (comboBox != null)
                             {
                                 comboBox.SetBinding(Selector.SelectedIndexProperty, binding);
@@ -111,7 +111,7 @@ namespace QUASAREN.Dialogs.Settings
                             }
                             else
                             {
-                                TextBox textBox = obj as TextBox;
+                                TextBox textBox = element as TextBox;
                                 if (textBox != null)
                                 {
                                     // The source updates on every keystroke, not only when the box
@@ -122,7 +122,7 @@ namespace QUASAREN.Dialogs.Settings
                                 }
                                 else
                                 {
-                                    ListView listView = obj as ListView;
+                                    ListView listView = element as ListView;
                                     if (listView != null)
                                         listView.SetBinding(ItemsControl.ItemsSourceProperty, binding);
                                 }
