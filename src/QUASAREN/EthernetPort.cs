@@ -37,7 +37,7 @@ namespace QUASAREN
             destinationIP=System.Net.IPAddress.Any;
             destinationPort=0;
             // The last OID component is the port number plus one, so port 0 reads index 1.
-            pStatus = new Parameter("pEthernetStatus", typeof(int), new uint[] { 1, 3, 6, 1, 4, 1, 18, 2, 2, 1, 37, 0 + number + 1 }, Convertors.EthernetStatusConverter);
+            pStatus = new Parameter("pEthernetStatus", typeof(int), new uint[] { 1, 3, 6, 1, 4, 1, 18, 2, 2, 1, 37, number + 1 }, Convertors.EthernetStatusConverter);
             MonitoringParameters.Add(pStatus);
             // The status handler is attached only after pStatus exists.
             InitializeEvents();
@@ -97,7 +97,7 @@ namespace QUASAREN
             : base(info,context)
         {
             destinationIP = (IPAddress)info.GetValue("destinationIP", typeof(IPAddress));
-            destinationPort = (int)info.GetInt32("destinationPort");
+            destinationPort = info.GetInt32("destinationPort");
 
         }
         [System.Security.Permissions.SecurityPermission(System.Security.Permissions.SecurityAction.Demand, SerializationFormatter = true)]

@@ -137,7 +137,7 @@ namespace QUASAREN
             var pIngress = new Parameter("pIngress", typeof(int),
                 new uint[]
                 {
-                    0x01, 3, 6, 1, 4, 1, 18, 2, 2, 1, 13, 0,
+                    1, 3, 6, 1, 4, 1, 18, 2, 2, 1, 13, 0,
                     number + 1
                 });
             var pEgress = new Parameter("pEgress", typeof(int),

@@ -170,7 +170,7 @@ namespace QUASAREN
         protected Port(SerializationInfo info, StreamingContext context)
         {
             Device = (Device)info.GetValue("Device", typeof(Device));
-            Number = (uint)info.GetUInt32("Number");
+            Number = info.GetUInt32("Number");
             Type = (PortType)info.GetValue("Type", typeof(PortType));
             pStatus = (Parameter)info.GetValue("pStatus", typeof(Parameter));
             pTextStatus = (Parameter)info.GetValue("pTextStatus", typeof(Parameter));

@@ -375,7 +375,7 @@ namespace QUASAREN {
         private void InitializePorts() {
             int i = 0;
             for (; i < 32 && (device.EthMask & (1 << i)) != 0; i++) {
-                VPort port = new VPort(this, (Port)device.EthernetPorts[i]);
+                VPort port = new VPort(this, device.EthernetPorts[i]);
                 Grid.SetRow(port, (i + 1) % 2);
                 Grid.SetColumn(port, i / 2 + i / 8);
                 portsGrid.Children.Add(port);
@@ -393,8 +393,8 @@ namespace QUASAREN {
             // When no Ethernet ports beyond the eighth exist, columns are trimmed to fit the E1
             // ports: 9 columns plus 10 for each full 16 E1 ports, at most all 26, e.g. 16 E1 ports
             // keep 19 and 32 keep all.
-            if ((((Mux)device).EthMask & 0xff00) == 0) {
-                int maxE = Math.Min(9 + ((Mux)device).E1Num / 16 * 10, portsGrid.ColumnDefinitions.Count);
+            if ((device.EthMask & 0xff00) == 0) {
+                int maxE = Math.Min(9 + device.E1Num / 16 * 10, portsGrid.ColumnDefinitions.Count);
                 int count = portsGrid.ColumnDefinitions.Count - maxE;
                 portsGrid.ColumnDefinitions.RemoveRange(maxE, count);
             }
@@ -407,20 +407,20 @@ namespace QUASAREN {
 
                 // This literal has 36 set bits and cannot equal a 32-bit mask; if EthMask is
                 // 64-bit it selects the 36-port layout.
-                if (((Mux)device).EthMask == 0xfffffffff) {
+                if (device.EthMask == 0xfffffffff) {
                     for (int i = 0; i < 34; i++) {
-                        port = new VPort(this, (Port)((Mux)device).EthernetPorts[i]);
+                        port = new VPort(this, device.EthernetPorts[i]);
                         Grid.SetRow(port, (i + 1) % 2);
                         Grid.SetColumn(port, i / 2 + i / 8);
                         portsGrid.Children.Add(port);
                         ports.Add(port);
                     }
-                    port = new VPort(this, (Port)((Mux)device).EthernetPorts[34]);
+                    port = new VPort(this, device.EthernetPorts[34]);
                     Grid.SetRow(port, 1);
                     Grid.SetColumn(port, 21);
                     portsGrid.Children.Add(port);
                     ports.Add(port);
-                    port = new VPort(this, (Port)((Mux)device).EthernetPorts[35]);
+                    port = new VPort(this, device.EthernetPorts[35]);
                     Grid.SetRow(port, 1);
                     Grid.SetColumn(port, 22);
                     portsGrid.Children.Add(port);
@@ -429,20 +429,20 @@ namespace QUASAREN {
                     break;
                 }
 
-                if (((Mux)device).EthMask == 0x3ffffff) {
+                if (device.EthMask == 0x3ffffff) {
                     for (int i = 0; i < 24; i++) {
-                        port = new VPort(this, (Port)((Mux)device).EthernetPorts[i]);
+                        port = new VPort(this, device.EthernetPorts[i]);
                         Grid.SetRow(port, (i + 1) % 2);
                         Grid.SetColumn(port, i / 2 + i / 8);
                         portsGrid.Children.Add(port);
                         ports.Add(port);
                     }
-                    port = new VPort(this, (Port)((Mux)device).EthernetPorts[24]);
+                    port = new VPort(this, device.EthernetPorts[24]);
                     Grid.SetRow(port, 1);
                     Grid.SetColumn(port, 21);
                     portsGrid.Children.Add(port);
                     ports.Add(port);
-                    port = new VPort(this, (Port)((Mux)device).EthernetPorts[25]);
+                    port = new VPort(this, device.EthernetPorts[25]);
                     Grid.SetRow(port, 1);
                     Grid.SetColumn(port, 22);
                     portsGrid.Children.Add(port);
@@ -451,26 +451,26 @@ namespace QUASAREN {
                     break;
                 }
 
-                if (((Mux)device).EthMask == 0xffffff) {
+                if (device.EthMask == 0xffffff) {
                     for (int i = 0; i < 16; i++) {
-                        port = new VPort(this, (Port)((Mux)device).EthernetPorts[i]);
+                        port = new VPort(this, device.EthernetPorts[i]);
                         Grid.SetRow(port, (i + 1) % 2);
                         Grid.SetColumn(port, i / 2 + i / 8);
                         portsGrid.Children.Add(port);
                         ports.Add(port);
                     }
-                    port = new VPort(this, (Port)((Mux)device).EthernetPorts[16]);
+                    port = new VPort(this, device.EthernetPorts[16]);
                     Grid.SetRow(port, 1);
                     Grid.SetColumn(port, 10);
                     portsGrid.Children.Add(port);
                     ports.Add(port);
-                    port = new VPort(this, (Port)((Mux)device).EthernetPorts[17]);
+                    port = new VPort(this, device.EthernetPorts[17]);
                     Grid.SetRow(port, 0);
                     Grid.SetColumn(port, 10);
                     portsGrid.Children.Add(port);
                     ports.Add(port);
                     for (int i = 18; i < 24; i++) {
-                        port = new VPort(this, (Port)((Mux)device).EthernetPorts[i]);
+                        port = new VPort(this, device.EthernetPorts[i]);
                         Grid.SetRow(port, 1);
                         // Ports 18 to 23 go to columns 11 to 16; i/21 shifts ports 21 to 23 one
                         // column further, past the spacer at column 14.
@@ -485,23 +485,23 @@ namespace QUASAREN {
                 // Fallback for other masks: only bits 0 to 5 are examined, ports are taken from
                 // EthernetPorts in order, and E1 ports start at column 5.
                 int j = 0;
-                if ((((Mux)device).EthMask & 1) != 0) {
-                    port = new VPort(this, (Port)((Mux)device).EthernetPorts[j++]);
+                if ((device.EthMask & 1) != 0) {
+                    port = new VPort(this, device.EthernetPorts[j++]);
                     Grid.SetRow(port, 1);
                     Grid.SetColumn(port, 0);
                     portsGrid.Children.Add(port);
                     ports.Add(port);
                 }
-                if ((((Mux)device).EthMask & 2) != 0) {
-                    port = new VPort(this, (Port)((Mux)device).EthernetPorts[j++]);
+                if ((device.EthMask & 2) != 0) {
+                    port = new VPort(this, device.EthernetPorts[j++]);
                     Grid.SetRow(port, 1);
                     Grid.SetColumn(port, 1);
                     portsGrid.Children.Add(port);
                     ports.Add(port);
                 }
                 for (int i = 2; i < 6; i++) {
-                    if ((((Mux)device).EthMask & (1 << i)) != 0) {
-                        port = new VPort(this, (Port)((Mux)device).EthernetPorts[j++]);
+                    if ((device.EthMask & (1 << i)) != 0) {
+                        port = new VPort(this, device.EthernetPorts[j++]);
                         Grid.SetRow(port, (i + 1) % 2);
                         Grid.SetColumn(port, i / 2 + 1);
                         portsGrid.Children.Add(port);
@@ -513,8 +513,8 @@ namespace QUASAREN {
             }
 
             // E1 ports fill two rows from column x, with a spacer column after every eight ports.
-            for (int i = 0; i < ((Mux)device).E1Num; i++) {
-                VPort port = new VPort(this, (Port)((Mux)device).E1Ports[i]);
+            for (int i = 0; i < device.E1Num; i++) {
+                VPort port = new VPort(this, device.E1Ports[i]);
                 Grid.SetRow(port, (i + 1) % 2);
                 Grid.SetColumn(port, i / 2 + x + i / 8);
                 portsGrid.Children.Add(port);

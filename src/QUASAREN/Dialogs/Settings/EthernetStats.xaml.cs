@@ -29,14 +29,14 @@ namespace QUASAREN.Dialogs.Settings
 				settingName.SetBinding(VisibilityProperty, b);
 				settingName.Text = string.Format("Порт {0}", i);
 				Grid.SetColumn(settingName, 0);
-				Grid.SetRow(settingName, i + 0);
+				Grid.SetRow(settingName, i);
 				Grid.Children.Add(settingName);
 
 				var status = new TextBlock();
 				status.Style = (Style)FindResource("StyleSettingsValue");
 				status.Visibility = Visibility.Collapsed;
 				Grid.SetColumn(status, 1);
-				Grid.SetRow(status, i + 0);
+				Grid.SetRow(status, i);
 				Grid.Children.Add(status);
 
 				// The name is registered in the Grid's namescope so the ElementName binding above
