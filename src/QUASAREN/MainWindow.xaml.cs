@@ -396,8 +396,8 @@ namespace QUASAREN
         private void device_Loaded(object sender, RoutedEventArgs e)
         {
             VisualDevice vDevice = (VisualDevice) sender;
-            for (double x = 0; x < map.Width; x += 100)
-                for (double y = 0; y < map.Height; y += 100)
+            for (double x = 0; x < map.Width; x += GlobalConst.StepXforNextDevice)
+                for (double y = 0; y < map.Height; y += GlobalConst.StepYforNextDevice)
                 {
                     hits.Clear();
                     RectangleGeometry rg = new RectangleGeometry(new Rect(x, y, vDevice.ActualWidth, vDevice.ActualHeight));

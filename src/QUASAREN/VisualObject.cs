@@ -66,7 +66,7 @@ namespace QUASAREN
 				new PropertyMetadata(false, new PropertyChangedCallback(OnSelectedChanged)));
 
 			PositionProperty = DependencyProperty.Register("Position", typeof(Point), typeof(VisualObject),
-				new PropertyMetadata(new Point(-1000, -1000), new PropertyChangedCallback(OnPositionChanged)));
+				new PropertyMetadata(new Point(GlobalConst.InitXPosition, GlobalConst.InitYPosition), new PropertyChangedCallback(OnPositionChanged)));
 		}
 
 		private static void OnPositionChanged(DependencyObject d, DependencyPropertyChangedEventArgs e)

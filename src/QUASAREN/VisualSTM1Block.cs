@@ -73,7 +73,7 @@ namespace QUASAREN
                     return;
             }
 
-            var sizeBorderBlock = new GridLength(5);
+            var sizeBorderBlock = new GridLength(GlobalConst.SizeBorderBlock);
 
             // Rows and columns exactly 5 high or wide are the spacers and keep their size. This
             // works only because no view size is 5.
@@ -91,7 +91,7 @@ namespace QUASAREN
         private VisualSTM1Block()
         {
             var heightWidthPort = new GridLength(25);
-            var sizeBorderBlock = new GridLength(5);
+            var sizeBorderBlock = new GridLength(GlobalConst.SizeBorderBlock);
             portsGrid = new Grid();
             // Three blocks of three port rows, each followed by a 5-unit spacer. The last spacer
             // is removed, leaving 11 rows with spacers at 3 and 7. With 7 columns that gives 63
@@ -124,10 +124,10 @@ namespace QUASAREN
             // A device that is not a Mux returns here, so the block gets no E1 ports, name or
             // bindings.
             if (device == null) return;
-            for (var j = 0; j < 63; j++)
+            for (var j = 0; j < STM1Port.MaxE1Ports; j++)
             {
                 // STM1 port n owns E1Ports[63n .. 63n+62], e.g. port 1 owns 63..125.
-                var port = new VPort(vDevice, device.E1Ports[j + (int)STM1Port.Number * 63], vPort, this)
+                var port = new VPort(vDevice, device.E1Ports[j + (int)STM1Port.Number * STM1Port.MaxE1Ports], vPort, this)
                     { Visibility = Visibility.Hidden };
                 // j = 21a + 3b + c maps to row 4c + a and column b. j=1 goes to row 4, column 0,
                 // and j=62 goes to row 10, column 6. Every cell is used exactly once.

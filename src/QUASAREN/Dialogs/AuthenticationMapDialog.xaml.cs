@@ -52,7 +52,7 @@ namespace QUASAREN.Dialogs
                     var data = new byte[fstr.Length];
                     fstr.Read(data, 0, (int)fstr.Length);
                     fstr.Close();
-                    var decryptData = Encryption.Decrypt(data, GeneratedUserAcc, "SHA1");
+                    var decryptData = Encryption.Decrypt(data, GeneratedUserAcc, GlobalConst.NameAlgEncryption);
                     if (decryptData == null )
                         return false;
                 }
