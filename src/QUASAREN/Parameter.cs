@@ -32,7 +32,6 @@ namespace QUASAREN
         private object newValue;
         private bool isActual;
         private bool isVisible;
-        private readonly uint[] array = new uint[100];
 
         /// <summary>
         /// Gets type of <code>Parameter</code> values.  
@@ -209,7 +208,6 @@ namespace QUASAREN
         /// <code>Parameter</code> value.</param>
         public Parameter(string name, Type type, UInt32[] oid)
         {
-            this.array[0] = 1;
             this.Name = name;
             this.ValueType = type;
             this.Oid = oid;
