@@ -217,65 +217,63 @@ namespace QUASAREN
                 return;
 
             Scrolling(currentPoint);
+            if (e.Data.GetDataPresent(typeof(Point)))
             {
-                if (e.Data.GetDataPresent(typeof(Point)))
-                {
-                    selection = true;
-                    selectionSquare.Points[2] = currentPoint;
-                    selectionSquare.Points[1] = new Point(selectionSquare.Points[0].X, selectionSquare.Points[2].Y);
-                    selectionSquare.Points[3] = new Point(selectionSquare.Points[2].X, selectionSquare.Points[0].Y);
-                }
-                else if (e.Data.GetDataPresent(typeof(Polygon)))
-                {
-                    //перемещение объектов
-                    if (VisualTreeHelper.HitTest(map, new Point(selectionSquare.Points[0].X + distX, selectionSquare.Points[0].Y)) == null ||
-                        VisualTreeHelper.HitTest(map, new Point(selectionSquare.Points[2].X + distX, selectionSquare.Points[2].Y)) == null)
-                        distX = 0;
-                    if (VisualTreeHelper.HitTest(map, new Point(selectionSquare.Points[0].X, selectionSquare.Points[0].Y + distY)) == null ||
-                        VisualTreeHelper.HitTest(map, new Point(selectionSquare.Points[2].X, selectionSquare.Points[2].Y + distY)) == null)
-                        distY = 0;
+                selection = true;
+                selectionSquare.Points[2] = currentPoint;
+                selectionSquare.Points[1] = new Point(selectionSquare.Points[0].X, selectionSquare.Points[2].Y);
+                selectionSquare.Points[3] = new Point(selectionSquare.Points[2].X, selectionSquare.Points[0].Y);
+            }
+            else if (e.Data.GetDataPresent(typeof(Polygon)))
+            {
+                //перемещение объектов
+                if (VisualTreeHelper.HitTest(map, new Point(selectionSquare.Points[0].X + distX, selectionSquare.Points[0].Y)) == null ||
+                    VisualTreeHelper.HitTest(map, new Point(selectionSquare.Points[2].X + distX, selectionSquare.Points[2].Y)) == null)
+                    distX = 0;
+                if (VisualTreeHelper.HitTest(map, new Point(selectionSquare.Points[0].X, selectionSquare.Points[0].Y + distY)) == null ||
+                    VisualTreeHelper.HitTest(map, new Point(selectionSquare.Points[2].X, selectionSquare.Points[2].Y + distY)) == null)
+                    distY = 0;
 
-                    selectionSquare.Points[0] = new Point(selectionSquare.Points[0].X + distX, selectionSquare.Points[0].Y + distY);
-                    selectionSquare.Points[2] = new Point(selectionSquare.Points[2].X + distX, selectionSquare.Points[2].Y + distY);
-                    selectionSquare.Points[1] = new Point(selectionSquare.Points[0].X, selectionSquare.Points[2].Y);
-                    selectionSquare.Points[3] = new Point(selectionSquare.Points[2].X, selectionSquare.Points[0].Y);
+                selectionSquare.Points[0] = new Point(selectionSquare.Points[0].X + distX, selectionSquare.Points[0].Y + distY);
+                selectionSquare.Points[2] = new Point(selectionSquare.Points[2].X + distX, selectionSquare.Points[2].Y + distY);
+                selectionSquare.Points[1] = new Point(selectionSquare.Points[0].X, selectionSquare.Points[2].Y);
+                selectionSquare.Points[3] = new Point(selectionSquare.Points[2].X, selectionSquare.Points[0].Y);
 
-                    foreach (VisualObject vObject in visualObjects)
-                        if (vObject.IsSelected)
-                            vObject.Position = new Point(vObject.Position.X + distX, vObject.Position.Y + distY);
-                }
-                else if (e.Data.GetDataPresent(typeof(VisualDevice)))
-                {
-                    VisualDevice vDevice = (VisualDevice)e.Data.GetData(typeof(VisualDevice));
-                    Point point1 = vDevice.Position;
-                    Point point2 = new Point(point1.X + vDevice.ActualWidth, point1.Y + vDevice.ActualHeight);
+                foreach (VisualObject vObject in visualObjects)
+                    if (vObject.IsSelected)
+                        vObject.Position = new Point(vObject.Position.X + distX, vObject.Position.Y + distY);
+            }
+            else if (e.Data.GetDataPresent(typeof(VisualDevice)))
+            {
+                VisualDevice vDevice = (VisualDevice)e.Data.GetData(typeof(VisualDevice));
+                Point point1 = vDevice.Position;
+                Point point2 = new Point(point1.X + vDevice.ActualWidth, point1.Y + vDevice.ActualHeight);
                     
-                    if (VisualTreeHelper.HitTest(map, new Point(point1.X + distX, point1.Y)) == null ||
-                        VisualTreeHelper.HitTest(map, new Point(point2.X + distX, point2.Y)) == null)
-                        distX = 0;
-                    if (VisualTreeHelper.HitTest(map, new Point(point1.X, point1.Y + distY)) == null ||
-                        VisualTreeHelper.HitTest(map, new Point(point2.X, point2.Y + distY)) == null)
-                        distY = 0;
+                if (VisualTreeHelper.HitTest(map, new Point(point1.X + distX, point1.Y)) == null ||
+                    VisualTreeHelper.HitTest(map, new Point(point2.X + distX, point2.Y)) == null)
+                    distX = 0;
+                if (VisualTreeHelper.HitTest(map, new Point(point1.X, point1.Y + distY)) == null ||
+                    VisualTreeHelper.HitTest(map, new Point(point2.X, point2.Y + distY)) == null)
+                    distY = 0;
 
-                    vDevice.Position = new Point(point1.X + distX, point1.Y + distY);
-                }
-                else if (e.Data.GetDataPresent(typeof(VRegion)))
-                {
-                    VRegion region = (VRegion)e.Data.GetData(typeof(VRegion));
-                    Point point1 = region.Position;
-                    Point point2 = new Point(point1.X + region.ActualWidth, point1.Y + region.ActualHeight);
+                vDevice.Position = new Point(point1.X + distX, point1.Y + distY);
+            }
+            else if (e.Data.GetDataPresent(typeof(VRegion)))
+            {
+                VRegion region = (VRegion)e.Data.GetData(typeof(VRegion));
+                Point point1 = region.Position;
+                Point point2 = new Point(point1.X + region.ActualWidth, point1.Y + region.ActualHeight);
 
-                    if (VisualTreeHelper.HitTest(map, new Point(point1.X + distX, point1.Y)) == null ||
-                        VisualTreeHelper.HitTest(map, new Point(point2.X + distX, point2.Y)) == null)
-                        distX = 0;
-                    if (VisualTreeHelper.HitTest(map, new Point(point1.X, point1.Y + distY)) == null ||
-                        VisualTreeHelper.HitTest(map, new Point(point2.X, point2.Y + distY)) == null)
-                        distY = 0;
+                if (VisualTreeHelper.HitTest(map, new Point(point1.X + distX, point1.Y)) == null ||
+                    VisualTreeHelper.HitTest(map, new Point(point2.X + distX, point2.Y)) == null)
+                    distX = 0;
+                if (VisualTreeHelper.HitTest(map, new Point(point1.X, point1.Y + distY)) == null ||
+                    VisualTreeHelper.HitTest(map, new Point(point2.X, point2.Y + distY)) == null)
+                    distY = 0;
 
-                    region.Position = new Point(point1.X + distX, point1.Y + distY);
-                    foreach (VisualDevice vDevice in region.vDevices)
-                        vDevice.RegionPosition = new Point(vDevice.RegionPosition.X + distX, vDevice.RegionPosition.Y + distY);
-                }
+                region.Position = new Point(point1.X + distX, point1.Y + distY);
+                foreach (VisualDevice vDevice in region.vDevices)
+                    vDevice.RegionPosition = new Point(vDevice.RegionPosition.X + distX, vDevice.RegionPosition.Y + distY);
             }
             startMove = currentPoint;
         }
@@ -323,42 +321,39 @@ namespace QUASAREN
 
         public void DeleteCommand_Executed(object sender, ExecutedRoutedEventArgs e)
         {
+            for (int i = 0; i < visualObjects.Count; ++i)
             {
-                for (int i = 0; i < visualObjects.Count; ++i)
+                VisualObject vObject = visualObjects[i];
+                if (vObject.IsSelected)
                 {
-                    VisualObject vObject = visualObjects[i];
-                    if (vObject.IsSelected)
+                    VRegion region = vObject as VRegion;
+                    if (region != null)
                     {
-                        VRegion region = vObject as VRegion;
-                        if (region != null)
+                        foreach (VisualDevice v in region.vDevices)
                         {
-                            foreach (VisualDevice v in region.vDevices)
-                            {
-                                RemoveLink(v.device);
-                                v.RemoveFrom(map);
-                                int index = visualObjects.IndexOf(v);
-                                visualObjects.Remove(v);
-                                App.Config.Devices.Remove(v.device);
-                                App.Log.Add(LogLevel.Device, string.Format("Удалено устройство {0}", v.device.IP));
-                                if (index >= 0 && index < i)
-                                    i--;
-                            }
-                            App.Regions.Remove(region);
-                            App.Log.Add(LogLevel.Device, string.Format("Удален регион {0}", region.Title));
+                            RemoveLink(v.device);
+                            v.RemoveFrom(map);
+                            int index = visualObjects.IndexOf(v);
+                            visualObjects.Remove(v);
+                            App.Config.Devices.Remove(v.device);
+                            App.Log.Add(LogLevel.Device, string.Format("Удалено устройство {0}", v.device.IP));
+                            if (index >= 0 && index < i)
+                                i--;
                         }
-                        else
-                        {
-                            VisualDevice vDevice = (VisualDevice)vObject;
-                            RemoveLink(vDevice.device);
-                            App.Config.Devices.Remove(vDevice.device);
-                            App.Log.Add(LogLevel.Device, string.Format("Удалено устройство {0}", vDevice.device.IP));
-                        }
-                        vObject.RemoveFrom(map);
-                        visualObjects.Remove(vObject);
-                        i--;
-                        App.Config.IsChanged = true;
-                        continue;
+                        App.Regions.Remove(region);
+                        App.Log.Add(LogLevel.Device, string.Format("Удален регион {0}", region.Title));
                     }
+                    else
+                    {
+                        VisualDevice vDevice = (VisualDevice)vObject;
+                        RemoveLink(vDevice.device);
+                        App.Config.Devices.Remove(vDevice.device);
+                        App.Log.Add(LogLevel.Device, string.Format("Удалено устройство {0}", vDevice.device.IP));
+                    }
+                    vObject.RemoveFrom(map);
+                    visualObjects.Remove(vObject);
+                    i--;
+                    App.Config.IsChanged = true;
                 }
             }
         }
@@ -639,16 +634,14 @@ namespace QUASAREN
 
             try
             {
-                {
-                    Rect bounds = Properties.Settings.Default.WindowPosition;
+                Rect bounds = Properties.Settings.Default.WindowPosition;
 
-                    Top = bounds.Top;
-                    Left = bounds.Left;
-                    Width = bounds.Width;
-                    Height = bounds.Height;
+                Top = bounds.Top;
+                Left = bounds.Left;
+                Width = bounds.Width;
+                Height = bounds.Height;
 
-                    cbDeviceView.SelectedIndex = (int)Settings.Default.DeviceView;
-                }
+                cbDeviceView.SelectedIndex = (int)Settings.Default.DeviceView;
             }
             catch (Exception)
             {
@@ -997,17 +990,17 @@ namespace QUASAREN
 
             if (pd.ShowDialog() == true)
             {
-                /// Printer part
+                // Printer part
                 SelectAllCommand_Executed(sender, e);
-                /// Resize
+                // Resize
                 int margin = 30;
                 Size size = new Size(pd.PrintableAreaWidth - margin * 2, pd.PrintableAreaHeight - margin * 2);
                 double ratio = Math.Min(size.Width / map.Width, size.Height / map.Height);
                 map.LayoutTransform = new ScaleTransform(ratio, ratio);
                 map.Measure(size);
-                /// Place map to margins
+                // Place map to margins
                 map.Arrange(new Rect(margin, margin, size.Width, size.Height));
-                /// Print
+                // Print
                 pd.PrintVisual(map, "Map");
                 map.LayoutTransform = null;
             }
