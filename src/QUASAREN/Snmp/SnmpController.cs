@@ -135,12 +135,12 @@ namespace QUASAREN.Snmp
                         // reads back, it is added unless an equal Mux already exists.
                         if (snmpTrapID == 0)
                         {
-                            Int64 frameIndex;
-                            Int32 moduleType;
+                            Int64 ethMask;
+                            Int32 e1Num;
                             IPAddress IPCCU = IPAddress.Parse(trap[1].ToString());
-                            if (Mux.GetConfiguration(IPCCU, out frameIndex, out moduleType))
+                            if (Mux.GetConfiguration(IPCCU, out ethMask, out e1Num))
                             {
-                                Mux mux = new Mux(IPCCU, frameIndex, moduleType);
+                                Mux mux = new Mux(IPCCU, ethMask, e1Num);
                                 if (!App.Config.Devices.Contains(mux))
                                 {
                                     // MainWindow belongs to the UI thread, so the add is
