@@ -131,7 +131,7 @@ namespace QUASAREN
         #region ISerializable
 
         /// <summary>
-        /// Initializing проинициализированного экземпляра класса <see cref="STM1Port"/> с заданными параметрами.
+        /// Инициализация нового экземпляра класса <see cref="STM1Port"/> с заданными параметрами.
         /// </summary>
         /// <param name="info">Информация, хранящаяся по ключу в <see cref="SerializationInfo">SerializationInfo</see>.</param>
         /// <param name="context">Контекст.</param>
