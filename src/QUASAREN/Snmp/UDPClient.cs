@@ -28,8 +28,7 @@ namespace QUASAREN.Snmp
             if (dgram == null || destEP == null)
                 return null;
             Send(dgram, dgram.Length, destEP);
-            byte[] rgram = Receive(ref remoteEP);
-            return rgram;
+            return Receive(ref remoteEP);
         }
 
         public bool ReuseAddress
