@@ -731,9 +731,9 @@ namespace QUASAREN
 
                 // The saved zoom applies to the map's size at zoom 0, as New sets it.
                 map.Height = map.Width = 2000;
-                double a = Math.Pow(1.25, App.Config.ZoomFactor);
-                map.Height *= a;
-                map.Width *= a;
+                double scale = Math.Pow(1.25, App.Config.ZoomFactor);
+                map.Height *= scale;
+                map.Width *= scale;
                 App.Config.IsChanged = false;
             }
         }
