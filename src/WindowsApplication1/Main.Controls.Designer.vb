@@ -32,7 +32,7 @@ Partial Class Main
     Friend WithEvents Cbutton1 As WindowsApplication1.Cbutton
     Friend WithEvents Status As WindowsApplication1.Cbutton
     Friend WithEvents Tab1 As System.Windows.Forms.TabControl
-    Friend WithEvents Tab1_Pasge1 As System.Windows.Forms.TabPage
+    Friend WithEvents Tab1_Page1 As System.Windows.Forms.TabPage
     Friend WithEvents Label13 As System.Windows.Forms.Label
     Friend WithEvents Label12 As System.Windows.Forms.Label
     Friend WithEvents Label11 As System.Windows.Forms.Label
@@ -56,7 +56,7 @@ Partial Class Main
     Friend WithEvents D005 As WindowsApplication1.Cbutton
     Friend WithEvents D004 As WindowsApplication1.Cbutton
     Friend WithEvents PictureBox2 As System.Windows.Forms.PictureBox
-    Friend WithEvents Tab1_Pasge2 As System.Windows.Forms.TabPage
+    Friend WithEvents Tab1_Page2 As System.Windows.Forms.TabPage
     Friend WithEvents D029 As WindowsApplication1.Cbutton
     Friend WithEvents D019 As WindowsApplication1.Cbutton
     Friend WithEvents D018 As WindowsApplication1.Cbutton
@@ -77,7 +77,7 @@ Partial Class Main
     Friend WithEvents D027 As WindowsApplication1.Cbutton
     Friend WithEvents D026 As WindowsApplication1.Cbutton
     Friend WithEvents PictureBox3 As System.Windows.Forms.PictureBox
-    Friend WithEvents Tab1_Pasge3 As System.Windows.Forms.TabPage
+    Friend WithEvents Tab1_Page3 As System.Windows.Forms.TabPage
     Friend WithEvents D048 As WindowsApplication1.Cbutton
     Friend WithEvents D038 As WindowsApplication1.Cbutton
     Friend WithEvents D037 As WindowsApplication1.Cbutton

@@ -37,7 +37,7 @@ Partial Public Class Main
         Me.ComboBox2 = New System.Windows.Forms.ComboBox()
         Me.ComboBox1 = New System.Windows.Forms.ComboBox()
         Me.Tab1 = New System.Windows.Forms.TabControl()
-        Me.Tab1_Pasge1 = New System.Windows.Forms.TabPage()
+        Me.Tab1_Page1 = New System.Windows.Forms.TabPage()
         Me.Label103 = New System.Windows.Forms.Label()
         Me.Label102 = New System.Windows.Forms.Label()
         Me.HSSD1_2 = New System.Windows.Forms.Button()
@@ -69,7 +69,7 @@ Partial Public Class Main
         Me.D005 = New WindowsApplication1.Cbutton()
         Me.D004 = New WindowsApplication1.Cbutton()
         Me.PictureBox2 = New System.Windows.Forms.PictureBox()
-        Me.Tab1_Pasge2 = New System.Windows.Forms.TabPage()
+        Me.Tab1_Page2 = New System.Windows.Forms.TabPage()
         Me.Label104 = New System.Windows.Forms.Label()
         Me.HSSD2 = New System.Windows.Forms.Button()
         Me.GroupBox6 = New System.Windows.Forms.GroupBox()
@@ -116,7 +116,7 @@ Partial Public Class Main
         Me.D028 = New WindowsApplication1.Cbutton()
         Me.D027 = New WindowsApplication1.Cbutton()
         Me.D026 = New WindowsApplication1.Cbutton()
-        Me.Tab1_Pasge3 = New System.Windows.Forms.TabPage()
+        Me.Tab1_Page3 = New System.Windows.Forms.TabPage()
         Me.Label105 = New System.Windows.Forms.Label()
         Me.HSSD3 = New System.Windows.Forms.Button()
         Me.GroupBox5 = New System.Windows.Forms.GroupBox()
@@ -165,7 +165,7 @@ Partial Public Class Main
         Me.D047 = New WindowsApplication1.Cbutton()
         Me.D046 = New WindowsApplication1.Cbutton()
         Me.D045 = New WindowsApplication1.Cbutton()
-        Me.Tab1_Pasge4 = New System.Windows.Forms.TabPage()
+        Me.Tab1_Page4 = New System.Windows.Forms.TabPage()
         Me.Label106 = New System.Windows.Forms.Label()
         Me.HSSD4 = New System.Windows.Forms.Button()
         Me.GroupBox3 = New System.Windows.Forms.GroupBox()
@@ -212,7 +212,7 @@ Partial Public Class Main
         Me.D066 = New WindowsApplication1.Cbutton()
         Me.D065 = New WindowsApplication1.Cbutton()
         Me.D064 = New WindowsApplication1.Cbutton()
-        Me.Tab1_Pasge5 = New System.Windows.Forms.TabPage()
+        Me.Tab1_Page5 = New System.Windows.Forms.TabPage()
         Me.Label107 = New System.Windows.Forms.Label()
         Me.HSSD5 = New System.Windows.Forms.Button()
         Me.GroupBox4 = New System.Windows.Forms.GroupBox()
@@ -285,19 +285,19 @@ Partial Public Class Main
         Me.Tab2_page2.SuspendLayout()
         Me.GroupBox2.SuspendLayout()
         Me.Tab1.SuspendLayout()
-        Me.Tab1_Pasge1.SuspendLayout()
+        Me.Tab1_Page1.SuspendLayout()
         Me.GroupBox7.SuspendLayout()
         CType(Me.PictureBox2, System.ComponentModel.ISupportInitialize).BeginInit()
-        Me.Tab1_Pasge2.SuspendLayout()
+        Me.Tab1_Page2.SuspendLayout()
         Me.GroupBox6.SuspendLayout()
         CType(Me.PictureBox3, System.ComponentModel.ISupportInitialize).BeginInit()
-        Me.Tab1_Pasge3.SuspendLayout()
+        Me.Tab1_Page3.SuspendLayout()
         Me.GroupBox5.SuspendLayout()
         CType(Me.PictureBox4, System.ComponentModel.ISupportInitialize).BeginInit()
-        Me.Tab1_Pasge4.SuspendLayout()
+        Me.Tab1_Page4.SuspendLayout()
         Me.GroupBox3.SuspendLayout()
         CType(Me.PictureBox5, System.ComponentModel.ISupportInitialize).BeginInit()
-        Me.Tab1_Pasge5.SuspendLayout()
+        Me.Tab1_Page5.SuspendLayout()
         Me.GroupBox4.SuspendLayout()
         CType(Me.PictureBox6, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.Tab3.SuspendLayout()
@@ -642,11 +642,11 @@ Partial Public Class Main
         'Tab1
         '
         Me.Tab1.Alignment = System.Windows.Forms.TabAlignment.Bottom
-        Me.Tab1.Controls.Add(Me.Tab1_Pasge1)
-        Me.Tab1.Controls.Add(Me.Tab1_Pasge2)
-        Me.Tab1.Controls.Add(Me.Tab1_Pasge3)
-        Me.Tab1.Controls.Add(Me.Tab1_Pasge4)
-        Me.Tab1.Controls.Add(Me.Tab1_Pasge5)
+        Me.Tab1.Controls.Add(Me.Tab1_Page1)
+        Me.Tab1.Controls.Add(Me.Tab1_Page2)
+        Me.Tab1.Controls.Add(Me.Tab1_Page3)
+        Me.Tab1.Controls.Add(Me.Tab1_Page4)
+        Me.Tab1.Controls.Add(Me.Tab1_Page5)
         Me.Tab1.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.Tab1.ImageList = Me.ImageList1
         Me.Tab1.ImeMode = System.Windows.Forms.ImeMode.NoControl
@@ -660,44 +660,44 @@ Partial Public Class Main
         Me.Tab1.SizeMode = System.Windows.Forms.TabSizeMode.FillToRight
         Me.Tab1.TabIndex = 0
         '
-        'Tab1_Pasge1
+        'Tab1_Page1
         '
-        Me.Tab1_Pasge1.BackColor = System.Drawing.Color.Transparent
-        Me.Tab1_Pasge1.Controls.Add(Me.Label103)
-        Me.Tab1_Pasge1.Controls.Add(Me.Label102)
-        Me.Tab1_Pasge1.Controls.Add(Me.HSSD1_2)
-        Me.Tab1_Pasge1.Controls.Add(Me.HSSD1_1)
-        Me.Tab1_Pasge1.Controls.Add(Me.Button8)
-        Me.Tab1_Pasge1.Controls.Add(Me.GroupBox7)
-        Me.Tab1_Pasge1.Controls.Add(Me.Label13)
-        Me.Tab1_Pasge1.Controls.Add(Me.Label12)
-        Me.Tab1_Pasge1.Controls.Add(Me.Label11)
-        Me.Tab1_Pasge1.Controls.Add(Me.Label10)
-        Me.Tab1_Pasge1.Controls.Add(Me.Label9)
-        Me.Tab1_Pasge1.Controls.Add(Me.Label8)
-        Me.Tab1_Pasge1.Controls.Add(Me.Label7)
-        Me.Tab1_Pasge1.Controls.Add(Me.Label6)
-        Me.Tab1_Pasge1.Controls.Add(Me.Label5)
-        Me.Tab1_Pasge1.Controls.Add(Me.D002)
-        Me.Tab1_Pasge1.Controls.Add(Me.Label2)
-        Me.Tab1_Pasge1.Controls.Add(Me.D008)
-        Me.Tab1_Pasge1.Controls.Add(Me.D001)
-        Me.Tab1_Pasge1.Controls.Add(Me.D007)
-        Me.Tab1_Pasge1.Controls.Add(Me.D003)
-        Me.Tab1_Pasge1.Controls.Add(Me.D006)
-        Me.Tab1_Pasge1.Controls.Add(Me.D009)
-        Me.Tab1_Pasge1.Controls.Add(Me.D010)
-        Me.Tab1_Pasge1.Controls.Add(Me.D005)
-        Me.Tab1_Pasge1.Controls.Add(Me.D004)
-        Me.Tab1_Pasge1.Controls.Add(Me.PictureBox2)
-        Me.Tab1_Pasge1.ImageKey = "Green_trentran.png"
-        Me.Tab1_Pasge1.Location = New System.Drawing.Point(4, 4)
-        Me.Tab1_Pasge1.Name = "Tab1_Pasge1"
-        Me.Tab1_Pasge1.Padding = New System.Windows.Forms.Padding(3)
-        Me.Tab1_Pasge1.Size = New System.Drawing.Size(936, 479)
-        Me.Tab1_Pasge1.TabIndex = 0
-        Me.Tab1_Pasge1.Text = "TẦNG 1"
-        Me.Tab1_Pasge1.ToolTipText = "Tầng 1"
+        Me.Tab1_Page1.BackColor = System.Drawing.Color.Transparent
+        Me.Tab1_Page1.Controls.Add(Me.Label103)
+        Me.Tab1_Page1.Controls.Add(Me.Label102)
+        Me.Tab1_Page1.Controls.Add(Me.HSSD1_2)
+        Me.Tab1_Page1.Controls.Add(Me.HSSD1_1)
+        Me.Tab1_Page1.Controls.Add(Me.Button8)
+        Me.Tab1_Page1.Controls.Add(Me.GroupBox7)
+        Me.Tab1_Page1.Controls.Add(Me.Label13)
+        Me.Tab1_Page1.Controls.Add(Me.Label12)
+        Me.Tab1_Page1.Controls.Add(Me.Label11)
+        Me.Tab1_Page1.Controls.Add(Me.Label10)
+        Me.Tab1_Page1.Controls.Add(Me.Label9)
+        Me.Tab1_Page1.Controls.Add(Me.Label8)
+        Me.Tab1_Page1.Controls.Add(Me.Label7)
+        Me.Tab1_Page1.Controls.Add(Me.Label6)
+        Me.Tab1_Page1.Controls.Add(Me.Label5)
+        Me.Tab1_Page1.Controls.Add(Me.D002)
+        Me.Tab1_Page1.Controls.Add(Me.Label2)
+        Me.Tab1_Page1.Controls.Add(Me.D008)
+        Me.Tab1_Page1.Controls.Add(Me.D001)
+        Me.Tab1_Page1.Controls.Add(Me.D007)
+        Me.Tab1_Page1.Controls.Add(Me.D003)
+        Me.Tab1_Page1.Controls.Add(Me.D006)
+        Me.Tab1_Page1.Controls.Add(Me.D009)
+        Me.Tab1_Page1.Controls.Add(Me.D010)
+        Me.Tab1_Page1.Controls.Add(Me.D005)
+        Me.Tab1_Page1.Controls.Add(Me.D004)
+        Me.Tab1_Page1.Controls.Add(Me.PictureBox2)
+        Me.Tab1_Page1.ImageKey = "Green_trentran.png"
+        Me.Tab1_Page1.Location = New System.Drawing.Point(4, 4)
+        Me.Tab1_Page1.Name = "Tab1_Page1"
+        Me.Tab1_Page1.Padding = New System.Windows.Forms.Padding(3)
+        Me.Tab1_Page1.Size = New System.Drawing.Size(936, 479)
+        Me.Tab1_Page1.TabIndex = 0
+        Me.Tab1_Page1.Text = "TẦNG 1"
+        Me.Tab1_Page1.ToolTipText = "Tầng 1"
         '
         'Label103
         '

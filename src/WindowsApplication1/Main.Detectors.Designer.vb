@@ -18,7 +18,7 @@ Partial Class Main
     Friend WithEvents D046 As Cbutton
     Friend WithEvents D045 As Cbutton
     Friend WithEvents PictureBox4 As System.Windows.Forms.PictureBox
-    Friend WithEvents Tab1_Pasge4 As System.Windows.Forms.TabPage
+    Friend WithEvents Tab1_Page4 As System.Windows.Forms.TabPage
     Friend WithEvents D057 As Cbutton
     Friend WithEvents D056 As Cbutton
     Friend WithEvents D054 As Cbutton
@@ -39,7 +39,7 @@ Partial Class Main
     Friend WithEvents D065 As Cbutton
     Friend WithEvents D064 As Cbutton
     Friend WithEvents PictureBox5 As System.Windows.Forms.PictureBox
-    Friend WithEvents Tab1_Pasge5 As System.Windows.Forms.TabPage
+    Friend WithEvents Tab1_Page5 As System.Windows.Forms.TabPage
     Friend WithEvents D086 As Cbutton
     Friend WithEvents D076 As Cbutton
     Friend WithEvents D075 As Cbutton

@@ -202,14 +202,14 @@ Partial Public Class Main
         ' Floors are checked from 1 to 5. When several are in alarm on a first alarm, the last
         ' matching floor decides the selected tab.
         If alarmtang1 = True Then
-            Tab1_Pasge1.ImageKey = "red_button1.png"
+            Tab1_Page1.ImageKey = "red_button1.png"
             If first_alarm = True Then
                 Tab1.SelectedIndex = 0
             End If
 
         End If
         If alarmtang2 = True Then
-            Tab1_Pasge2.ImageKey = "red_button1.png"
+            Tab1_Page2.ImageKey = "red_button1.png"
             If first_alarm = True Then
                 Tab1.SelectedIndex = 1
             End If
@@ -217,7 +217,7 @@ Partial Public Class Main
 
         End If
         If alarmtang3 = True Then
-            Tab1_Pasge3.ImageKey = "red_button1.png"
+            Tab1_Page3.ImageKey = "red_button1.png"
             If first_alarm = True Then
                 Tab1.SelectedIndex = 2
             End If
@@ -225,7 +225,7 @@ Partial Public Class Main
 
         End If
         If alarmtang4 = True Then
-            Tab1_Pasge4.ImageKey = "red_button1.png"
+            Tab1_Page4.ImageKey = "red_button1.png"
             If first_alarm = True Then
                 Tab1.SelectedIndex = 3
             End If
@@ -233,7 +233,7 @@ Partial Public Class Main
 
         End If
         If alarmtang5 = True Then
-            Tab1_Pasge5.ImageKey = "red_button1.png"
+            Tab1_Page5.ImageKey = "red_button1.png"
             If first_alarm = True Then
                 Tab1.SelectedIndex = 4
             End If
@@ -564,11 +564,11 @@ Partial Public Class Main
         alarmtang3 = False
         alarmtang4 = False
         alarmtang5 = False
-        Tab1_Pasge1.ImageKey = "Green_trentran.png"
-        Tab1_Pasge2.ImageKey = "Green_trentran.png"
-        Tab1_Pasge3.ImageKey = "Green_trentran.png"
-        Tab1_Pasge4.ImageKey = "Green_trentran.png"
-        Tab1_Pasge5.ImageKey = "Green_trentran.png"
+        Tab1_Page1.ImageKey = "Green_trentran.png"
+        Tab1_Page2.ImageKey = "Green_trentran.png"
+        Tab1_Page3.ImageKey = "Green_trentran.png"
+        Tab1_Page4.ImageKey = "Green_trentran.png"
+        Tab1_Page5.ImageKey = "Green_trentran.png"
         systemalarm = False
         Status.Visible = True
         Status.BackgroundImage = My.Resources.gr

@@ -344,58 +344,58 @@ Partial Class Main
         Me.D045.Text = "U"
         Me.D045.UseVisualStyleBackColor = False
         '
-        'Tab1_Pasge4
+        'Tab1_Page4
         '
-        Me.Tab1_Pasge4.Controls.Add(Me.Label106)
-        Me.Tab1_Pasge4.Controls.Add(Me.HSSD4)
-        Me.Tab1_Pasge4.Controls.Add(Me.GroupBox3)
-        Me.Tab1_Pasge4.Controls.Add(Me.Label71)
-        Me.Tab1_Pasge4.Controls.Add(Me.Label70)
-        Me.Tab1_Pasge4.Controls.Add(Me.Label69)
-        Me.Tab1_Pasge4.Controls.Add(Me.Label68)
-        Me.Tab1_Pasge4.Controls.Add(Me.Label67)
-        Me.Tab1_Pasge4.Controls.Add(Me.Label66)
-        Me.Tab1_Pasge4.Controls.Add(Me.Label65)
-        Me.Tab1_Pasge4.Controls.Add(Me.Label64)
-        Me.Tab1_Pasge4.Controls.Add(Me.Label63)
-        Me.Tab1_Pasge4.Controls.Add(Me.Label62)
-        Me.Tab1_Pasge4.Controls.Add(Me.Label61)
-        Me.Tab1_Pasge4.Controls.Add(Me.Label60)
-        Me.Tab1_Pasge4.Controls.Add(Me.Label59)
-        Me.Tab1_Pasge4.Controls.Add(Me.Label58)
-        Me.Tab1_Pasge4.Controls.Add(Me.Label57)
-        Me.Tab1_Pasge4.Controls.Add(Me.Label56)
-        Me.Tab1_Pasge4.Controls.Add(Me.Label55)
-        Me.Tab1_Pasge4.Controls.Add(Me.Label54)
-        Me.Tab1_Pasge4.Controls.Add(Me.Label53)
-        Me.Tab1_Pasge4.Controls.Add(Me.PictureBox5)
-        Me.Tab1_Pasge4.Controls.Add(Me.D057)
-        Me.Tab1_Pasge4.Controls.Add(Me.D056)
-        Me.Tab1_Pasge4.Controls.Add(Me.D054)
-        Me.Tab1_Pasge4.Controls.Add(Me.D055)
-        Me.Tab1_Pasge4.Controls.Add(Me.D049)
-        Me.Tab1_Pasge4.Controls.Add(Me.D050)
-        Me.Tab1_Pasge4.Controls.Add(Me.D053)
-        Me.Tab1_Pasge4.Controls.Add(Me.D052)
-        Me.Tab1_Pasge4.Controls.Add(Me.D051)
-        Me.Tab1_Pasge4.Controls.Add(Me.D058)
-        Me.Tab1_Pasge4.Controls.Add(Me.D059)
-        Me.Tab1_Pasge4.Controls.Add(Me.D061)
-        Me.Tab1_Pasge4.Controls.Add(Me.D060)
-        Me.Tab1_Pasge4.Controls.Add(Me.D062)
-        Me.Tab1_Pasge4.Controls.Add(Me.D063)
-        Me.Tab1_Pasge4.Controls.Add(Me.D067)
-        Me.Tab1_Pasge4.Controls.Add(Me.D066)
-        Me.Tab1_Pasge4.Controls.Add(Me.D065)
-        Me.Tab1_Pasge4.Controls.Add(Me.D064)
-        Me.Tab1_Pasge4.ImageKey = "Green_trentran.png"
-        Me.Tab1_Pasge4.Location = New System.Drawing.Point(4, 4)
-        Me.Tab1_Pasge4.Name = "Tab1_Pasge4"
-        Me.Tab1_Pasge4.Padding = New System.Windows.Forms.Padding(3)
-        Me.Tab1_Pasge4.Size = New System.Drawing.Size(936, 479)
-        Me.Tab1_Pasge4.TabIndex = 3
-        Me.Tab1_Pasge4.Text = "TẦNG 4  "
-        Me.Tab1_Pasge4.UseVisualStyleBackColor = True
+        Me.Tab1_Page4.Controls.Add(Me.Label106)
+        Me.Tab1_Page4.Controls.Add(Me.HSSD4)
+        Me.Tab1_Page4.Controls.Add(Me.GroupBox3)
+        Me.Tab1_Page4.Controls.Add(Me.Label71)
+        Me.Tab1_Page4.Controls.Add(Me.Label70)
+        Me.Tab1_Page4.Controls.Add(Me.Label69)
+        Me.Tab1_Page4.Controls.Add(Me.Label68)
+        Me.Tab1_Page4.Controls.Add(Me.Label67)
+        Me.Tab1_Page4.Controls.Add(Me.Label66)
+        Me.Tab1_Page4.Controls.Add(Me.Label65)
+        Me.Tab1_Page4.Controls.Add(Me.Label64)
+        Me.Tab1_Page4.Controls.Add(Me.Label63)
+        Me.Tab1_Page4.Controls.Add(Me.Label62)
+        Me.Tab1_Page4.Controls.Add(Me.Label61)
+        Me.Tab1_Page4.Controls.Add(Me.Label60)
+        Me.Tab1_Page4.Controls.Add(Me.Label59)
+        Me.Tab1_Page4.Controls.Add(Me.Label58)
+        Me.Tab1_Page4.Controls.Add(Me.Label57)
+        Me.Tab1_Page4.Controls.Add(Me.Label56)
+        Me.Tab1_Page4.Controls.Add(Me.Label55)
+        Me.Tab1_Page4.Controls.Add(Me.Label54)
+        Me.Tab1_Page4.Controls.Add(Me.Label53)
+        Me.Tab1_Page4.Controls.Add(Me.PictureBox5)
+        Me.Tab1_Page4.Controls.Add(Me.D057)
+        Me.Tab1_Page4.Controls.Add(Me.D056)
+        Me.Tab1_Page4.Controls.Add(Me.D054)
+        Me.Tab1_Page4.Controls.Add(Me.D055)
+        Me.Tab1_Page4.Controls.Add(Me.D049)
+        Me.Tab1_Page4.Controls.Add(Me.D050)
+        Me.Tab1_Page4.Controls.Add(Me.D053)
+        Me.Tab1_Page4.Controls.Add(Me.D052)
+        Me.Tab1_Page4.Controls.Add(Me.D051)
+        Me.Tab1_Page4.Controls.Add(Me.D058)
+        Me.Tab1_Page4.Controls.Add(Me.D059)
+        Me.Tab1_Page4.Controls.Add(Me.D061)
+        Me.Tab1_Page4.Controls.Add(Me.D060)
+        Me.Tab1_Page4.Controls.Add(Me.D062)
+        Me.Tab1_Page4.Controls.Add(Me.D063)
+        Me.Tab1_Page4.Controls.Add(Me.D067)
+        Me.Tab1_Page4.Controls.Add(Me.D066)
+        Me.Tab1_Page4.Controls.Add(Me.D065)
+        Me.Tab1_Page4.Controls.Add(Me.D064)
+        Me.Tab1_Page4.ImageKey = "Green_trentran.png"
+        Me.Tab1_Page4.Location = New System.Drawing.Point(4, 4)
+        Me.Tab1_Page4.Name = "Tab1_Page4"
+        Me.Tab1_Page4.Padding = New System.Windows.Forms.Padding(3)
+        Me.Tab1_Page4.Size = New System.Drawing.Size(936, 479)
+        Me.Tab1_Page4.TabIndex = 3
+        Me.Tab1_Page4.Text = "TẦNG 4  "
+        Me.Tab1_Page4.UseVisualStyleBackColor = True
         '
         'Label106
         '
@@ -1048,19 +1048,19 @@ Partial Class Main
         Me.D064.Text = "U"
         Me.D064.UseVisualStyleBackColor = False
         '
-        'Tab1_Pasge5
+        'Tab1_Page5
         '
-        Me.Tab1_Pasge5.Controls.Add(Me.Label107)
-        Me.Tab1_Pasge5.Controls.Add(Me.HSSD5)
-        Me.Tab1_Pasge5.Controls.Add(Me.GroupBox4)
-        Me.Tab1_Pasge5.Controls.Add(Me.Label90)
-        Me.Tab1_Pasge5.Controls.Add(Me.Label89)
-        Me.Tab1_Pasge5.Controls.Add(Me.Label88)
-        Me.Tab1_Pasge5.Controls.Add(Me.Label87)
-        Me.Tab1_Pasge5.Controls.Add(Me.Label86)
-        Me.Tab1_Pasge5.Controls.Add(Me.Label85)
-        Me.Tab1_Pasge5.Controls.Add(Me.Label84)
-        Me.Tab1_Pasge5.Controls.Add(Me.Label83)
+        Me.Tab1_Page5.Controls.Add(Me.Label107)
+        Me.Tab1_Page5.Controls.Add(Me.HSSD5)
+        Me.Tab1_Page5.Controls.Add(Me.GroupBox4)
+        Me.Tab1_Page5.Controls.Add(Me.Label90)
+        Me.Tab1_Page5.Controls.Add(Me.Label89)
+        Me.Tab1_Page5.Controls.Add(Me.Label88)
+        Me.Tab1_Page5.Controls.Add(Me.Label87)
+        Me.Tab1_Page5.Controls.Add(Me.Label86)
+        Me.Tab1_Page5.Controls.Add(Me.Label85)
+        Me.Tab1_Page5.Controls.Add(Me.Label84)
+        Me.Tab1_Page5.Controls.Add(Me.Label83)
     End Sub
 
 End Class

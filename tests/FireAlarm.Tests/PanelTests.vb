@@ -67,7 +67,7 @@ Public Class PanelTests
                      Assert.That(IsRed(m.D045) AndAlso IsRed(m.Status) AndAlso m.systemalarm, [Is].True, "marker and status red")
                      Assert.That(Floors(m), [Is].EqualTo({False, False, True, False, False}))
                  End Sub)
-            Assert.That(WaitFor(Function() m.Tab1.SelectedIndex = 2 AndAlso m.Tab1_Pasge3.ImageKey = "red_button1.png"), [Is].True, "floor 3 tab red and selected")
+            Assert.That(WaitFor(Function() m.Tab1.SelectedIndex = 2 AndAlso m.Tab1_Page3.ImageKey = "red_button1.png"), [Is].True, "floor 3 tab red and selected")
             Assert.That(WaitFor(Function() Not m.D045.Visible, 3000) AndAlso WaitFor(Function() m.D045.Visible, 3000), [Is].True, "D045 blinks")
             Assert.That(OnUi(Function() m.TextBox1.Text), [Is].EqualTo(logBefore & sent), "the message once in the log")
             OnUi(Sub() m.Tab1.SelectedIndex = 0)
@@ -82,7 +82,7 @@ Public Class PanelTests
                      m.Tab1.SelectedIndex = 2
                      Assert.That(Not IsRed(m.D045) AndAlso m.D045.Visible AndAlso Not IsRed(m.Status) AndAlso Not m.systemalarm, [Is].True, "all normal")
                      Assert.That(Floors(m), [Is].All.False)
-                     Assert.That(m.Tab1_Pasge3.ImageKey, [Is].EqualTo("Green_trentran.png"))
+                     Assert.That(m.Tab1_Page3.ImageKey, [Is].EqualTo("Green_trentran.png"))
                  End Sub)
         Finally
             panel.StandardInput.Close()
@@ -110,7 +110,7 @@ Public Class PanelTests
                  Assert.That(IsRed(m.D013) AndAlso m.alarm(13) AndAlso m.alarm_tang(0), [Is].True, "D013 in alarm")
                  Assert.That(Floors(m), [Is].EqualTo({False, True, False, False, False}))
              End Sub)
-        Assert.That(WaitFor(Function() m.Tab1_Pasge2.ImageKey = "red_button1.png" AndAlso Not m.D013.Visible, 3000), [Is].True, "floor 2 red, D013 blinks")
+        Assert.That(WaitFor(Function() m.Tab1_Page2.ImageKey = "red_button1.png" AndAlso Not m.D013.Visible, 3000), [Is].True, "floor 2 red, D013 blinks")
         OnUi(Sub()
                  Click(m.Button1)
                  Assert.That(Not IsRed(m.D013) AndAlso m.D013.Visible AndAlso Not m.alarm(13) AndAlso Not m.alarm_tang(0), [Is].True, "D013 normal")
