@@ -51,8 +51,8 @@ public sealed class StandInAgent : IDisposable
     }
 }
 
-// The SNMP jobs (add multiplexer, monitoring, traps, scan, port menu, E1 link, reboot, properties,
-// date and time) against the stand-in device, then the rules they rest on.
+// What the program does over SNMP (add multiplexer, monitoring, traps, scan, port menu, E1 link,
+// reboot, properties, date and time) against the stand-in device, then the rules it rests on.
 public class SnmpTests : IClassFixture<StandInAgent>
 {
     private static Mux NewMux()
